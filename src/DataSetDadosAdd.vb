@@ -1,0 +1,6 @@
+Partial Public Class DataSetDadosAdd
+    
+    Partial Public Class DadosAddDataTable
+    End Class
+    
+End Class

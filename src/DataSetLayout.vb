@@ -1,0 +1,2 @@
+Partial Class DataSetLayout
+End Class
