@@ -1,0 +1,54 @@
+Public Class BancoTests
+
+    <Fact>
+    Public Sub AddMotivoGravaPorCommandERecusaCodigoRepetido()
+        Prepara()
+        Executa("delete from motivosbloqueio where CodBloqueio = 901")
+        Dim f As New FrmAddMotivo
+        f.Show()
+        f.NumId.Value = 901
+        f.TxtDescricao.Text = "Teste 'aspas'"
+        f.Button1.PerformClick()
+        Assert.Equal("Teste 'aspas'", Valor("select Descricao from motivosbloqueio where CodBloqueio = 901"))
+
+        f = New FrmAddMotivo
+        f.Show()
+        f.NumId.Value = 901
+        f.TxtDescricao.Text = "Outro"
+        Dim vMsg = ComMsgBox(Sub() f.Button1.PerformClick(), "OK")
+        Assert.Contains(vMsg, Function(m) m.Contains("Codigo Bloqueio ja existente"))
+        Assert.Equal(1, CInt(Valor("select count(*) from motivosbloqueio where CodBloqueio = 901")))
+        f.Close()
+    End Sub
+End Class
+
+Public Class InventarioTests
+
+    <Fact>
+    Public Sub IniciarMoveEstoqueEDesfazQuandoFalha()
+        Prepara()
+        Executa("delete from estoque where Etiqueta like 'INV__'")
+        Executa("delete from inventario where Etiqueta like 'INV__'")
+        Dim idA As Long = Insere("insert into produtos (Codigo, Descricao) values ('TINVA', 'Inventario A')")
+        Dim idB As Long = Insere("insert into produtos (Codigo, Descricao) values ('TINVB', 'Inventario B')")
+        Dim idL As Long = Insere("insert into locales (Locale) values ('Camara inventario')")
+        Executa("insert into estoque (Etiqueta, IdLocale, IdProduto) values ('INVA1'," & idL & "," & idA & "),('INVB1'," & idL & "," & idB & "),('INVB2'," & idL & "," & idB & ")")
+        Executa("insert into inventario (Etiqueta, IdLocale, IdProduto) values ('INVB2', 0, 0)")
+
+        Dim f As New FrmInventario
+        f.Show()
+        Seleciona(f.CbLocale, idL)
+        Seleciona(f.CbProduto, idA)
+        ComMsgBox(Sub() f.BtIniciar.PerformClick(), "Yes")
+        Assert.Equal(CLng(idA), CLng(Valor("select IdProduto from inventario where Etiqueta = 'INVA1'")))
+        Assert.Null(Valor("select Etiqueta from estoque where Etiqueta = 'INVA1'"))
+
+        ' INVB2 is already counted elsewhere: the copy fails and the transaction is rolled back.
+        Seleciona(f.CbProduto, idB)
+        Dim vMsg = ComMsgBox(Sub() f.BtIniciar.PerformClick(), "Yes", "OK")
+        Assert.Contains(vMsg, Function(m) m.Contains("Duplicate"))
+        Assert.Equal(2, CInt(Valor("select count(*) from estoque where IdProduto = " & idB)))
+        Assert.Null(Valor("select Etiqueta from inventario where Etiqueta = 'INVB1'"))
+        f.Close()
+    End Sub
+End Class

@@ -1,0 +1,85 @@
+''' <summary>
+''' What the tests share: the program's globals loaded as at start, a query for checks, and an
+''' answer to the message boxes that the screens' own code shows.
+''' </summary>
+Public Module Comum
+
+    Private vPronto As Boolean
+
+    ''' <summary>Loads the globals from Configuracao.xml as the program's start does.</summary>
+    Public Sub Prepara()
+        If vPronto Then Exit Sub
+        CarregaConfiguracao()
+        vUtente = "admin"
+        vNivel = 4
+        vPronto = True
+    End Sub
+
+    ''' <summary>The first column of the first row of a query, or Nothing.</summary>
+    Public Function Valor(ByVal eptSql As String) As Object
+        Dim cn As ADODB.Connection = ConectarDB()
+        Dim rs As New ADODB.Recordset
+        rs.Open(eptSql, cn, 1, -1)
+        Valor = Nothing
+        If rs.RecordCount > 0 Then Valor = rs.Fields(0).Value
+        rs.Close()
+        cn.Close()
+    End Function
+
+    ''' <summary>Selects the combo item whose CaricaCombo value is eptValor.</summary>
+    Public Sub Seleciona(ByVal eptCombo As ComboBox, ByVal eptValor As Object)
+        For i As Integer = 0 To eptCombo.Items.Count - 1
+            If CType(eptCombo.Items(i), CaricaCombo).Valor.ToString = eptValor.ToString Then eptCombo.SelectedIndex = i
+        Next
+    End Sub
+
+    ''' <summary>Inserts a row and returns its new id.</summary>
+    Public Function Insere(ByVal eptSql As String) As Long
+        Dim cn As ADODB.Connection = ConectarDB()
+        cn.Execute(eptSql)
+        Dim rs As ADODB.Recordset = cn.Execute("select last_insert_id()")
+        Insere = rs.Fields(0).Value
+        cn.Close()
+    End Function
+
+    Public Sub Executa(ByVal eptSql As String)
+        Dim cn As ADODB.Connection = ConectarDB()
+        cn.Execute(eptSql)
+        cn.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action and clicks the button whose text is one of eptBotoes on every message box
+    ''' that it shows (Mono's MessageBoxForm); returns the texts of those message boxes.
+    ''' </summary>
+    Public Function ComMsgBox(ByVal eptAcao As Action, ParamArray eptBotoes() As String) As List(Of String)
+        Dim vTextos As New List(Of String)
+        Dim vTimer As New Timer With {.Interval = 50}
+        AddHandler vTimer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms
+                                        If f.GetType.Name = "MessageBoxForm" Then
+                                            vTextos.Add(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                                            Dim vBotao As Button = Botao(f, eptBotoes)
+                                            If vBotao IsNot Nothing Then vBotao.PerformClick() Else f.Close()
+                                            Exit For
+                                        End If
+                                    Next
+                                End Sub
+        vTimer.Start()
+        Try
+            eptAcao()
+        Finally
+            vTimer.Stop()
+        End Try
+        Return vTextos
+    End Function
+
+    Private Function Botao(ByVal eptControl As Control, ByVal eptBotoes() As String) As Button
+        For Each c As Control In eptControl.Controls
+            If TypeOf c Is Button AndAlso Array.IndexOf(eptBotoes, c.Text.Replace("&", "")) >= 0 Then Return c
+            Dim vInterno As Button = Botao(c, eptBotoes)
+            If vInterno IsNot Nothing Then Return vInterno
+        Next
+        Return Nothing
+    End Function
+End Module
