@@ -30,7 +30,7 @@ Partial Public Class FrmAddProduto
     End Sub
 
 
-    Private Sub FrmAddProduto_Load(sender As Object, e As EventArgs)
+    Private Sub FrmAddProduto_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         CbValidade.Text = "meses"
 
         CaricaEmbalagens()

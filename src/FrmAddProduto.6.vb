@@ -190,7 +190,7 @@ Partial Public Class FrmAddProduto
         BD.Close()
         BD = Nothing
     End Sub
-    Private Sub TxtRefer_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtRefer.TextChanged
+    Private Sub TxtRefer_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtRefer.TextChanged, TxtCodigoERP.TextChanged
         ' Changes are flagged only while a product is being added.
         If xAdd = True Then xAlterou = True
     End Sub
@@ -463,6 +463,32 @@ Partial Public Class FrmAddProduto
         BD.Execute(xSQL)
         BD.Close()
         BD = Nothing
+        Me.CaricaCategorias()
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the category chosen in CbCategoria; a category that products use is refused.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If CType(CbCategoria.SelectedItem, CaricaCombo).Valor <= 0 Then Exit Sub
+        If MsgBox("Tem certeza?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical) <> MsgBoxResult.Yes Then Exit Sub
+        Dim BD As ADODB.Connection = ConectarDB()
+        Dim Cmd As New ADODB.Command
+        Dim rdUM As New ADODB.Recordset
+        Cmd.ActiveConnection = BD
+        Cmd.CommandText = "select idProduto from produtos where idCategoria = ?"
+        Cmd.Parameters.Append(Cmd.CreateParameter("idCategoria", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 0, CInt(CType(CbCategoria.SelectedItem, CaricaCombo).Valor)))
+        rdUM.Open(Cmd)
+        If rdUM.RecordCount > 0 Then
+            rdUM.Close()
+            BD.Close()
+            MsgBox("Categoria usada por produtos", vbCritical)
+            Exit Sub
+        End If
+        rdUM.Close()
+        Cmd.CommandText = "delete from categoria where idCategoria = ?"
+        Cmd.Execute()
+        BD.Close()
         Me.CaricaCategorias()
     End Sub
 End Class
