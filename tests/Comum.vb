@@ -6,6 +6,9 @@ Public Module Comum
 
     Private vPronto As Boolean
 
+    ''' <summary>The file name that ComMsgBox gives to a file dialog (Mono's DialogForm).</summary>
+    Public ArquivoDialogo As String
+
     ''' <summary>Loads the globals from Configuracao.xml as the program's start does.</summary>
     Public Sub Prepara()
         If vPronto Then Exit Sub
@@ -50,7 +53,8 @@ Public Module Comum
 
     ''' <summary>
     ''' Runs the action and clicks the button whose text is one of eptBotoes on every message box
-    ''' that it shows (Mono's MessageBoxForm); returns the texts of those message boxes.
+    ''' that it shows (Mono's MessageBoxForm), and ArquivoDialogo to a file dialog; returns the texts of
+    ''' those message boxes.
     ''' </summary>
     Public Function ComMsgBox(ByVal eptAcao As Action, ParamArray eptBotoes() As String) As List(Of String)
         Dim vTextos As New List(Of String)
@@ -58,9 +62,14 @@ Public Module Comum
         AddHandler vTimer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms
                                         If f.GetType.Name = "MessageBoxForm" Then
-                                            vTextos.Add(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                                            vTextos.Add(Campo(f, "msgbox_text"))
                                             Dim vBotao As Button = Botao(f, eptBotoes)
                                             If vBotao IsNot Nothing Then vBotao.PerformClick() Else f.Close()
+                                            Exit For
+                                        ElseIf f.GetType.Name = "DialogForm" Then
+                                            Dim vDialogo As Object = Campo(f, "owner")
+                                            Campo(vDialogo, "fileNameComboBox").Text = ArquivoDialogo
+                                            Campo(vDialogo, "openSaveButton").PerformClick()
                                             Exit For
                                         End If
                                     Next
@@ -72,6 +81,14 @@ Public Module Comum
             vTimer.Stop()
         End Try
         Return vTextos
+    End Function
+
+    Private Function Campo(ByVal eptObjeto As Object, ByVal eptNome As String) As Object
+        Dim vTipo As Type = eptObjeto.GetType
+        Do Until vTipo.GetField(eptNome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) IsNot Nothing
+            vTipo = vTipo.BaseType
+        Loop
+        Return vTipo.GetField(eptNome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(eptObjeto)
     End Function
 
     Private Function Botao(ByVal eptControl As Control, ByVal eptBotoes() As String) As Button
