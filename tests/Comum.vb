@@ -51,13 +51,18 @@ Public Module Comum
         cn.Close()
     End Sub
 
+    Public Function ComMsgBox(ByVal eptAcao As Action, ParamArray eptBotoes() As String) As List(Of String)
+        Return ComDialogo(eptAcao, Nothing, eptBotoes)
+    End Function
+
     ''' <summary>
     ''' Runs the action and clicks the button whose text is one of eptBotoes on every message box
-    ''' that it shows (Mono's MessageBoxForm), and ArquivoDialogo to a file dialog; returns the texts of
-    ''' those message boxes.
+    ''' that it shows (Mono's MessageBoxForm), gives ArquivoDialogo to a file dialog, and hands each
+    ''' other dialog that opens to eptAoAbrir once; returns the texts of the message boxes.
     ''' </summary>
-    Public Function ComMsgBox(ByVal eptAcao As Action, ParamArray eptBotoes() As String) As List(Of String)
+    Public Function ComDialogo(ByVal eptAcao As Action, ByVal eptAoAbrir As Action(Of Form), ParamArray eptBotoes() As String) As List(Of String)
         Dim vTextos As New List(Of String)
+        Dim vVistos As New List(Of Form)
         Dim vTimer As New Timer With {.Interval = 50}
         AddHandler vTimer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms
@@ -71,6 +76,10 @@ Public Module Comum
                                             Campo(vDialogo, "fileNameComboBox").Text = ArquivoDialogo
                                             Campo(vDialogo, "openSaveButton").PerformClick()
                                             Exit For
+                                        ElseIf f.Modal AndAlso eptAoAbrir IsNot Nothing AndAlso Not vVistos.Contains(f) Then
+                                            vVistos.Add(f)
+                                            eptAoAbrir(f)
+                                            Exit For
                                         End If
                                     Next
                                 End Sub
@@ -81,6 +90,27 @@ Public Module Comum
             vTimer.Stop()
         End Try
         Return vTextos
+    End Function
+
+    ''' <summary>Clicks a grid cell as the mouse does: the pointer moves there, then button down, Click,
+    ''' MouseClick and button up.</summary>
+    Public Sub ClicaCelula(ByVal eptGrid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal eptRiga As Integer, ByVal eptCol As Integer)
+        Dim vX As Integer = Chama(eptGrid, "ColLeft", eptCol) + 2
+        Dim vY As Integer = Chama(eptGrid, "RowTop", eptRiga) + 2
+        Dim vMouse As New MouseEventArgs(MouseButtons.Left, 1, vX, vY, 0)
+        Chama(eptGrid, "OnMouseMove", vMouse)
+        Chama(eptGrid, "OnMouseDown", vMouse)
+        Chama(eptGrid, "OnClick", EventArgs.Empty)
+        Chama(eptGrid, "OnMouseClick", vMouse)
+        Chama(eptGrid, "OnMouseUp", vMouse)
+    End Sub
+
+    Private Function Chama(ByVal eptObjeto As Object, ByVal eptNome As String, ByVal eptArg As Object) As Object
+        Dim vTipo As Type = eptObjeto.GetType
+        Do Until vTipo.GetMethod(eptNome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) IsNot Nothing
+            vTipo = vTipo.BaseType
+        Loop
+        Return vTipo.GetMethod(eptNome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(eptObjeto, New Object() {eptArg})
     End Function
 
     Private Function Campo(ByVal eptObjeto As Object, ByVal eptNome As String) As Object
