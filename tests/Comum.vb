@@ -105,6 +105,11 @@ Public Module Comum
         Chama(eptGrid, "OnMouseUp", vMouse)
     End Sub
 
+    ''' <summary>Presses a key on a control as the keyboard does (KeyPress).</summary>
+    Public Sub Tecla(ByVal eptControl As Control, ByVal eptTecla As Char)
+        Chama(eptControl, "OnKeyPress", New KeyPressEventArgs(eptTecla))
+    End Sub
+
     Private Function Chama(ByVal eptObjeto As Object, ByVal eptNome As String, ByVal eptArg As Object) As Object
         Dim vTipo As Type = eptObjeto.GetType
         Do Until vTipo.GetMethod(eptNome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) IsNot Nothing

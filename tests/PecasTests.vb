@@ -87,3 +87,69 @@ Public Class PecasTests
         ComMsgBox(Sub() f.Close(), "OK")
     End Sub
 End Class
+
+Public Class PecasTelasTests
+
+    <Fact>
+    Public Sub CodigoComEnterCarregaOProdutoOuAvisa()
+        Prepara()
+        Dim vCodigo As String = "ENT" & Now.Ticks Mod 1000000
+        Dim idP As Long = Insere("insert into produtos (Codigo, Descricao) values ('" & vCodigo & "', 'Produto por codigo')")
+        Dim f As New FrmAddProduto
+        f.Show()
+        f.TxtCodProd.Text = vCodigo
+        Tecla(f.TxtCodProd, Chr(13))
+        Assert.Equal(idP.ToString, f.TxtCodigo.Text)
+        Assert.Equal("Produto por codigo", f.TxtDescriz.Text)
+
+        f.TxtCodProd.Text = "NAOEXISTE"
+        Dim vMsg = ComMsgBox(Sub() Tecla(f.TxtCodProd, Chr(13)), "OK")
+        Assert.Contains("Produto inexistente", vMsg)
+        Assert.Equal(idP.ToString, f.TxtCodigo.Text)
+        ComMsgBox(Sub() f.Close(), "Yes", "OK")
+    End Sub
+
+    <Fact>
+    Public Sub CreateReportMostraATabelaEscolhida()
+        Prepara()
+        Dim u As New FrmUtility
+        u.Show()
+        u.Button5.PerformClick()
+        Dim r As FrmCreateReport = Application.OpenForms("FrmCreateReport")
+        r.CbTabella.SelectedItem = "statusop"
+        Dim vTexto As String = ""
+        ComDialogo(Sub() r.Button1.PerformClick(),
+                   Sub(d)
+                       Dim s As FrmStampaReport = d
+                       vTexto = s.C1r.Fields("LblDados").Text
+                       Assert.Equal(CInt(Valor("select count(*) from statusop")), CType(s.C1r.DataSource.Recordset, DataTable).Rows.Count)
+                       s.Close()
+                   End Sub)
+        Assert.Equal("Tabela: statusop", vTexto)
+        r.Close()
+        u.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Converte300Para203PeloUtility()
+        Prepara()
+        Dim u As New FrmUtility
+        u.Show()
+        u.TxtFields.Text = "^XA" & vbCrLf & "^FT300,600^A0B,42,42^FH\^FDTeste^FS" & vbCrLf & "^XZ"
+        u.Button10.PerformClick()
+        Assert.Contains("^FT203,406^A0B,28,28^FH", u.TextBox1.Text)
+        u.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LoginTecnicoRecusaSenhaErrada()
+        Prepara()
+        Dim f As New FrmLogin
+        f.xTipoLogin = 2
+        f.Show()
+        f.TextBox1.Text = "Euro000000"
+        f.Button1.PerformClick()
+        Assert.Equal(DialogResult.No, f.DialogResult)
+        Assert.False(f.GroupBox1.Visible)
+    End Sub
+End Class
