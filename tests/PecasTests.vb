@@ -153,3 +153,24 @@ Public Class PecasTelasTests
         Assert.False(f.GroupBox1.Visible)
     End Sub
 End Class
+
+Public Class RastreabilidadeTests
+
+    <Fact>
+    Public Sub ConcluirPreencheODataSetETotaliza()
+        Prepara()
+        Dim idP As Long = Insere("insert into produtos (Codigo, Descricao) values ('TRAST', 'Rastreado')")
+        Executa("insert into producao (DataHora, Etiqueta, idProduto, PesoBalanca, Quant, Conferido) values (now(), 'RST" & idP & "A', " & idP & ", 2.5, 1, 1), (now(), 'RST" & idP & "B', " & idP & ", 3, 1, 0)")
+        Dim f As New FrmRastreabilidade
+        f.Show()
+        f.DtAl.Value = Now.AddMinutes(1)
+        Seleciona(f.CbProduto, idP)
+        f.Button2.PerformClick()
+        Assert.Equal(3, f.C1F1.Rows.Count)
+        Assert.Equal("RST" & idP & "A", f.C1F1(1, "RG"))
+        Assert.Equal("Sim", f.C1F1(1, "Leitura"))
+        Assert.Equal("TRAST Rastreado", f.C1F1(2, "Produto"))
+        Assert.Equal("Total: 2 (Peso Total: " & Format(5.5, "N2") & " Kg)", f.LblTotale.Text)
+        f.Close()
+    End Sub
+End Class
