@@ -179,6 +179,7 @@ Namespace C1.Win.C1FlexGrid
             BackColor = SystemColors.Window
             Controls.Add(_editor)
             AddHandler _editor.Leave, Sub() CommitEdit()
+            AddHandler _editor.PreviewKeyDown, Sub(s, e) e.IsInputKey = e.KeyCode = Keys.Enter OrElse e.KeyCode = Keys.Escape
             AddHandler _editor.KeyDown,
                 Sub(s, e)
                     If e.KeyCode = Keys.Enter Then CommitEdit() : e.SuppressKeyPress = True
@@ -677,7 +678,7 @@ Namespace C1.Win.C1FlexGrid
         End Sub
 
         Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
-            Return {Keys.Up, Keys.Down, Keys.Left, Keys.Right}.Contains(keyData) OrElse MyBase.IsInputKey(keyData)
+            Return {Keys.Up, Keys.Down, Keys.Left, Keys.Right, Keys.Enter}.Contains(keyData) OrElse MyBase.IsInputKey(keyData)
         End Function
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)

@@ -37,7 +37,7 @@ Namespace C1.Win.C1Input
         Private Function Coerce(v As Object) As Object
             If v Is Nothing OrElse IsDBNull(v) OrElse DataType Is GetType(String) Then Return If(IsDBNull(v), Nothing, v)
             If TypeOf v Is String Then
-                If DataType Is GetType(Date) Then Return If(CStr(v).Trim() = "", Nothing, Date.Parse(CStr(v)))
+                If DataType Is GetType(Date) Then Return If(CStr(v).Trim() = "", Nothing, CObj(Date.Parse(CStr(v))))
                 v = If(CStr(v).Trim() = "", 0, Double.Parse(CStr(v), Globalization.NumberStyles.Any))
             End If
             Return Convert.ChangeType(v, DataType)

@@ -1,7 +1,7 @@
 ' Small stand-in for the ComponentOne C1Sizer, C1SuperTooltip, C1Report and C1PrintPreviewControl
 ' components (and the C1Ribbon and C1Report namespaces that the program only imports), which no
-' registry serves. They are built on the standard Windows Forms Panel, ToolTip, PrintDocument and
-' PrintPreviewControl. Only the members that the program calls are here.
+' registry serves. They are built on the standard Windows Forms Panel, ToolTip and ToolStrip and on
+' System.Drawing's PrintDocument. Only the members that the program calls are here.
 
 Namespace C1.Win.C1Ribbon
     ' The program only imports this namespace.
@@ -73,7 +73,7 @@ Namespace C1.C1Report
 
         Public Sub New()
             AddHandler Document.BeginPrint, Sub() _line = 0
-            AddHandler Document.PrintPage, AddressOf PrintPage
+            AddHandler Document.PrintPage, Sub(s, e) e.HasMorePages = DrawPage(e.Graphics, e.MarginBounds, _line)
         End Sub
 
         Public Property ReportDefinition As String
@@ -104,19 +104,33 @@ Namespace C1.C1Report
             Return list
         End Function
 
-        Private Sub PrintPage(sender As Object, e As PrintPageEventArgs)
-            Dim all = Lines(), y As Single = e.MarginBounds.Top
+        ''' <summary>Draws the lines from line on that area and moves line past them; True while lines remain.</summary>
+        Private Function DrawPage(g As Graphics, area As Rectangle, ByRef line As Integer) As Boolean
+            Dim all = Lines(), y As Single = area.Top
             Using font As New Font("Arial", 8), sf As New StringFormat
                 sf.SetTabStops(0, Enumerable.Repeat(100.0F, 20).ToArray())
-                Dim h = font.GetHeight(e.Graphics)
-                While _line < all.Count AndAlso y + h <= e.MarginBounds.Bottom
-                    e.Graphics.DrawString(all(_line), font, Brushes.Black, e.MarginBounds.Left, y, sf)
+                Dim h = font.GetHeight(g)
+                While line < all.Count AndAlso y + h <= area.Bottom
+                    g.DrawString(all(line), font, Brushes.Black, area.Left, y, sf)
                     y += h
-                    _line += 1
+                    line += 1
                 End While
             End Using
-            e.HasMorePages = _line < all.Count
-        End Sub
+            Return line < all.Count
+        End Function
+
+        ''' <summary>The pages as 8.5 x 11 inch pictures at 100 pixels an inch, for a preview that needs no printer.</summary>
+        Friend Function PageImages() As List(Of Bitmap)
+            Dim pages As New List(Of Bitmap), line = 0, more = True
+            While more
+                pages.Add(New Bitmap(850, 1100))
+                Using g = Graphics.FromImage(pages.Last())
+                    g.Clear(Color.White)
+                    more = DrawPage(g, New Rectangle(100, 100, 650, 900), line)
+                End Using
+            End While
+            Return pages
+        End Function
 
         Private Sub BeginInit() Implements ISupportInitialize.BeginInit : End Sub
         Private Sub EndInit() Implements ISupportInitialize.EndInit : End Sub
@@ -125,31 +139,52 @@ End Namespace
 
 Namespace C1.Win.C1Preview
 
-    ''' <summary>A print preview of a C1Report's Document (or of a PrintDocument).</summary>
+    ''' <summary>Shows the pages of a C1Report one under the other, drawn when first painted.</summary>
     Public Class C1PreviewPane
-        Inherits PrintPreviewControl
+        Inherits Panel
         Implements ISupportInitialize
 
-        Private _document As Object
+        Private _document As Object, _pages As List(Of Bitmap)
+
+        Public Sub New()
+            AutoScroll = True
+            DoubleBuffered = True
+            BackColor = SystemColors.AppWorkspace
+        End Sub
 
         Public Property IntegrateExternalTools As Boolean
 
-        Public Shadows Property Document As Object
+        Public Property Document As Object
             Get
                 Return _document
             End Get
             Set(value As Object)
                 _document = value
-                Dim report = TryCast(value, Global.C1.C1Report.C1Report)
-                MyBase.Document = If(report IsNot Nothing, report.Document, TryCast(value, PrintDocument))
+                _pages = Nothing
+                Invalidate()
             End Set
         End Property
+
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            Dim report = TryCast(_document, Global.C1.C1Report.C1Report)
+            If report Is Nothing Then Return
+            If _pages Is Nothing Then
+                _pages = report.PageImages()
+                AutoScrollMinSize = New Size(_pages(0).Width + 20, _pages.Count * (_pages(0).Height + 10) + 10)
+            End If
+            Dim y = 10 + AutoScrollPosition.Y
+            For Each page In _pages
+                e.Graphics.DrawImage(page, 10 + AutoScrollPosition.X, y, page.Width, page.Height)
+                y += page.Height + 10
+            Next
+        End Sub
 
         Private Sub BeginInit() Implements ISupportInitialize.BeginInit : End Sub
         Private Sub EndInit() Implements ISupportInitialize.EndInit : End Sub
     End Class
 
-    ''' <summary>The preview pane under a tool strip whose button prints the document.</summary>
+    ''' <summary>The preview pane under a tool strip whose button prints the report.</summary>
     Public Class C1PrintPreviewControl
         Inherits Panel
         Implements ISupportInitialize
@@ -173,10 +208,10 @@ Namespace C1.Win.C1Preview
         End Property
 
         Private Sub PrintClicked(sender As Object, e As EventArgs)
-            Dim doc = DirectCast(PreviewPane, PrintPreviewControl).Document
-            If doc Is Nothing Then Return
-            Using dialog As New PrintDialog With {.Document = doc, .UseEXDialog = True}
-                If dialog.ShowDialog() = DialogResult.OK Then doc.Print()
+            Dim report = TryCast(Document, Global.C1.C1Report.C1Report)
+            If report Is Nothing Then Return
+            Using dialog As New PrintDialog With {.Document = report.Document, .UseEXDialog = True}
+                If dialog.ShowDialog() = DialogResult.OK Then report.Document.Print()
             End Using
         End Sub
 
