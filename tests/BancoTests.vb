@@ -52,3 +52,29 @@ Public Class InventarioTests
         f.Close()
     End Sub
 End Class
+
+Public Class DadosServerTests
+
+    <Fact>
+    Public Sub TesteHabilitaSalvarSoComConexaoValida()
+        Prepara()
+        Dim f As New FrmDadosServer
+        f.Show()
+        Dim vMsg = ComMsgBox(Sub() f.Button2.PerformClick(), "OK")
+        Assert.Contains("Teste OK", vMsg)
+        Assert.True(f.BtSalva.Enabled)
+
+        f.TxtPassword.Text = "errada"
+        Assert.False(f.BtSalva.Enabled)
+        vMsg = ComMsgBox(Sub() f.Button2.PerformClick(), "OK")
+        Assert.Contains(vMsg, Function(m) m.StartsWith("Erro>>> ") AndAlso m.Contains("Access denied"))
+        Assert.False(f.BtSalva.Enabled)
+
+        f.TxtPassword.Text = xPasswordMySQL
+        f.TxtBcoDados.Text = "BancoInexistente"
+        vMsg = ComMsgBox(Sub() f.Button2.PerformClick(), "OK")
+        Assert.Contains(vMsg, Function(m) m.StartsWith("Erro>>> ") AndAlso m.Contains("Unknown database"))
+        Assert.False(f.BtSalva.Enabled)
+        f.Close()
+    End Sub
+End Class
