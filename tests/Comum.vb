@@ -92,6 +92,19 @@ Public Module Comum
         Return vTextos
     End Function
 
+    ''' <summary>Loads a manifest into FrmExpedicao through its Pesquisar button and FrmRomaneios.</summary>
+    Public Sub CarregaRomaneio(ByVal eptForm As FrmExpedicao, ByVal eptId As Long)
+        ComDialogo(Sub() eptForm.Button1.PerformClick(),
+                   Sub(d)
+                       Dim r As FrmRomaneios = d
+                       r.Button2.PerformClick()
+                       For i As Integer = 1 To r.C1F1.Rows.Count - 1
+                           If r.C1F1(i, 1).ToString = eptId.ToString Then ClicaCelula(r.C1F1, i, 2)
+                       Next
+                       r.Button1.PerformClick()
+                   End Sub)
+    End Sub
+
     ''' <summary>Clicks a grid cell as the mouse does: the pointer moves there, then button down, Click,
     ''' MouseClick and button up.</summary>
     Public Sub ClicaCelula(ByVal eptGrid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal eptRiga As Integer, ByVal eptCol As Integer)

@@ -71,15 +71,7 @@ Public Class PecasTests
 
         Dim f As New FrmExpedicao
         ComMsgBox(Sub() f.Show(), "OK")
-        ComDialogo(Sub() f.Button1.PerformClick(),
-                   Sub(d)
-                       Dim r As FrmRomaneios = d
-                       r.Button2.PerformClick()
-                       For i As Integer = 1 To r.C1F1.Rows.Count - 1
-                           If r.C1F1(i, 1).ToString = idExp.ToString Then ClicaCelula(r.C1F1, i, 2)
-                       Next
-                       r.Button1.PerformClick()
-                   End Sub)
+        CarregaRomaneio(f, idExp)
         Dim vMsg = ComMsgBox(Sub() f.BtExcluir.PerformClick(), "Yes", "OK")
         Assert.Contains(vMsg, Function(m) m.Contains("Duplicate"))
         Assert.NotNull(Valor("select idExpedicao from expedicao where idExpedicao = " & idExp))
