@@ -166,3 +166,37 @@ Public Class RastreabilidadeTests
         f.Close()
     End Sub
 End Class
+
+Public Class CategoriaTests
+
+    <Fact>
+    Public Sub CategoriaEntraEExcluiSoSemProdutos()
+        Prepara()
+        Dim vNome As String = "Cat" & Now.Ticks Mod 1000000
+        Dim f As New FrmAddProduto
+        f.Show()
+        f.BtAdicionar.PerformClick()
+        ComDialogo(Sub() f.Button5.PerformClick(),
+                   Sub(d)
+                       For Each c As Control In d.Controls
+                           If TypeOf c Is TextBox Then c.Text = vNome
+                       Next
+                       For Each c As Control In d.Controls
+                           If TypeOf c Is Button AndAlso c.Text = "OK" Then CType(c, Button).PerformClick()
+                       Next
+                   End Sub)
+        Dim idCat As Long = Valor("select idCategoria from categoria where descricao = '" & vNome & "'")
+        Executa("insert into produtos (Codigo, idCategoria) values ('TCAT', " & idCat & ")")
+        Seleciona(f.CbCategoria, idCat)
+        Dim vMsg = ComMsgBox(Sub() f.Button1.PerformClick(), "Yes", "OK")
+        Assert.Contains("Categoria usada por produtos", vMsg)
+        Assert.NotNull(Valor("select idCategoria from categoria where idCategoria = " & idCat))
+
+        Executa("update produtos set idCategoria = 0 where idCategoria = " & idCat)
+        Seleciona(f.CbCategoria, idCat)
+        ComMsgBox(Sub() f.Button1.PerformClick(), "Yes", "OK")
+        Assert.Null(Valor("select idCategoria from categoria where idCategoria = " & idCat))
+        Assert.DoesNotContain(f.CbCategoria.Items.Cast(Of CaricaCombo), Function(c) c.Valor.ToString = idCat.ToString)
+        ComMsgBox(Sub() f.Close(), "Yes", "OK")
+    End Sub
+End Class
