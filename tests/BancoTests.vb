@@ -78,3 +78,30 @@ Public Class DadosServerTests
         f.Close()
     End Sub
 End Class
+
+Public Class LogTests
+
+    <Fact>
+    Public Sub ExclusaoDeInventarioApareceNoLog()
+        Prepara()
+        Dim vCodigo As String = "LOG" & Now.Ticks Mod 1000000
+        Dim idP As Long = Insere("insert into produtos (Codigo, Descricao) values ('" & vCodigo & "', 'Produto log')")
+        Executa("insert into inventario (Etiqueta, IdProduto) values ('" & vCodigo & "', " & idP & ")")
+        Dim f As New FrmInventario
+        f.Show()
+        Seleciona(f.CbProduto, idP)
+        ComMsgBox(Sub() f.Button3.PerformClick(), "Yes")
+        Assert.Null(Valor("select Etiqueta from inventario where IdProduto = " & idP))
+        f.Close()
+
+        Dim l As New FrmLog
+        l.Show()
+        l.TxtDesc.Text = vCodigo
+        l.Button15.PerformClick()
+        Dim vGrid As C1.Win.C1FlexGrid.C1FlexGrid = l.Controls.Find("C1F3", True)(0)
+        Assert.Equal(2, vGrid.Rows.Count)
+        Assert.Equal("Exclusao de Inventario produto: " & vCodigo & " - Produto log", vGrid(1, "Descricao"))
+        Assert.Equal("admin", vGrid(1, "usuario"))
+        l.Close()
+    End Sub
+End Class
