@@ -46,8 +46,8 @@ Public Class FrmCercaLote
 
         If RdOp.RecordCount > 0 Then
             Do While Not RdOp.EOF
-                C1F1(C1F1.Rows.Count - 1, 1) = IIf(IsDBNull(RdOp.Fields("Lote").Value) = True, "", RdOp.Fields("Lote").Value)
                 C1F1.Rows.Add()
+                C1F1(C1F1.Rows.Count - 1, 1) = IIf(IsDBNull(RdOp.Fields("Lote").Value) = True, "", RdOp.Fields("Lote").Value)
                 RdOp.MoveNext()
             Loop
         End If

@@ -382,7 +382,6 @@ where Producao.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' 
     End Sub
 
     Private Sub CbProduto_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CbProduto.SelectedIndexChanged
-        Button5.Enabled = False
     End Sub
 
     ''' <summary>
