@@ -119,6 +119,8 @@ Partial Public Class FrmAddProduto
         rs.Close()
         rs = Nothing
 
+        AtualizarCamposAdd("Produtos")
+
 #Region "Campi aggiuntivi"
 
         Dim idField As Long
@@ -197,8 +199,6 @@ Partial Public Class FrmAddProduto
         ' All three queries share this connection, so it is closed only after the last recordset.
         db.Close()
         db = Nothing
-
-        AtualizarCamposAdd("Produtos")
 
     End Sub
 

@@ -1015,7 +1015,7 @@ Public Class FrmLayout
             r("PesoMin") = IIf(IsDBNull(rs.Fields("PesoMin").Value) = True, 0, rs.Fields("PesoMin").Value)
             r("PesoMax") = IIf(IsDBNull(rs.Fields("PesoMax").Value) = True, 0, rs.Fields("PesoMax").Value)
             r("LocalArquivo") = IIf(IsDBNull(rs.Fields("LocalArquivo").Value) = True, "", rs.Fields("LocalArquivo").Value)
-            r("IsChrysler") = IIf(IsDBNull(rs.Fields("IsChrysler").Value) = True, 0, rs.Fields("IsChrysler").Value)
+            r("IsTalvedex") = IIf(IsDBNull(rs.Fields("IsChrysler").Value) = True, 0, rs.Fields("IsChrysler").Value)
             r("TipoEtiqueta") = IIf(IsDBNull(rs.Fields("TipoEtiqueta").Value) = True, 0, rs.Fields("TipoEtiqueta").Value)
 
             ds.Tables("Etiquetas").Rows.Add(r)
@@ -1129,7 +1129,7 @@ Public Class FrmLayout
                     xPesoMin = IIf(IsDBNull(r("PesoMin")), 0, r("PesoMin"))
                     xPesoMax = IIf(IsDBNull(r("PesoMax")), 0, r("PesoMax"))
                     x5 = IIf(IsDBNull(r("LocalArquivo")), "", r("LocalArquivo"))
-                    x6 = IIf(IsDBNull(r("IsChrysler")), 0, r("IsChrysler"))
+                    x6 = IIf(IsDBNull(r("IsTalvedex")), 0, r("IsTalvedex"))
                     x7 = IIf(IsDBNull(r("TipoEtiqueta")), 0, r("TipoEtiqueta"))
 
                     ' Str writes a period as decimal separator and a leading space for
