@@ -93,6 +93,9 @@ Partial Public Class FrmExpedicao
             vIsPortaSerialPlaca = LeggeStr("Conexoes", "IsPortaSerialPlaca")
         End If
 
+        If vIsPortaSerialPlaca = 1 Then AprePortaCom3()
+        AprePortaComBarcode()
+        ConectarBalanca()
 
     End Sub
     Private Sub CarregaLocale()
@@ -189,19 +192,23 @@ Partial Public Class FrmExpedicao
     Private Sub RunClient()
 
 
-        ' The thread ends once the socket reports it is no longer connected.
-        Do While clientSocket.Connected = True
-            Dim buffer() As Byte
-            serverStream = clientSocket.GetStream()
-            ReDim buffer(clientSocket.ReceiveBufferSize)
-            'FLUSH THE STRING OF IT'S OLD DATA
-            Call serverStream.Read(buffer, 0, clientSocket.ReceiveBufferSize)
-            Call GetDispData(buffer) 'CONVERT TELNET COMMANDS AND BINARY NUMBERS IN TO ASCII
-            ' readData is shared with the UI thread; ShowText reads it after marshaling.
-            readData = DispData 'TRANSFER DATA FROM STRING TO DISPLAY VARIABLE
-            DispData = ""
-            Call ShowText()
-        Loop
+        ' The thread ends once the socket reports it is no longer connected, or on any exception,
+        ' which is how it stops when FrmExpedicao_FormClosing closes the socket under the Read.
+        Try
+            Do While clientSocket.Connected = True
+                Dim buffer() As Byte
+                serverStream = clientSocket.GetStream()
+                ReDim buffer(clientSocket.ReceiveBufferSize)
+                'FLUSH THE STRING OF IT'S OLD DATA
+                Call serverStream.Read(buffer, 0, clientSocket.ReceiveBufferSize)
+                Call GetDispData(buffer) 'CONVERT TELNET COMMANDS AND BINARY NUMBERS IN TO ASCII
+                ' readData is shared with the UI thread; ShowText reads it after marshaling.
+                readData = DispData 'TRANSFER DATA FROM STRING TO DISPLAY VARIABLE
+                DispData = ""
+                Call ShowText()
+            Loop
+        Catch ex As Exception
+        End Try
 
 
     End Sub

@@ -999,7 +999,6 @@ Partial Class FrmExpedicao
         Me.BtStart.TabIndex = 183
         Me.BtStart.Text = "Start"
         Me.BtStart.UseVisualStyleBackColor = False
-        Me.BtStart.Visible = False
         '
         'Panel2
         '

@@ -1,0 +1,124 @@
+''' <summary>
+''' The jobs that end at a device or an outside program, through the screens' own code, against the
+''' stand-ins that run.sh starts (their output and inputs in /tmp/norvino).
+''' </summary>
+Public Class DispositivosTests
+
+    Private Const Dev As String = "/tmp/norvino/"
+
+    ''' <summary>Waits up to ten seconds, running the screens' messages, for the condition.</summary>
+    Private Function Espera(ByVal eptCondicao As Func(Of Boolean)) As Boolean
+        For i As Integer = 1 To 100
+            If eptCondicao() Then Return True
+            Application.DoEvents()
+            Threading.Thread.Sleep(100)
+        Next
+        Return False
+    End Function
+
+    Private Function Zebra() As String
+        Return If(IO.File.Exists(Dev & "zebra.zpl"), IO.File.ReadAllText(Dev & "zebra.zpl"), "")
+    End Function
+
+    <Fact>
+    Public Sub ImpressaoDeTesteDoLayoutChegaAZebraPelaFilaEPorTcp()
+        Prepara()
+        Dim vMarca As String = Now.ToString("HHmmssfff")
+        Executa("delete from etiquetas where Nome = 'TZebra'")
+        Dim vId As Long = Insere("insert into etiquetas (Nome, CodZPL) values ('TZebra', '^XA^FDFila " & vMarca & "^FS^XZ')")
+        Dim vDireta As Integer = vPrinterDireta
+        Dim f As New FrmLayout
+        f.Show()
+        Seleciona(f.CbEtiqueta, vId)
+        Try
+            ' Not 1: through ImprimeZPL to the CUPS queue Zebra1, whose device is the stand-in.
+            vPrinterDireta = 0
+            f.Button21.PerformClick()
+            Assert.True(Espera(Function() Zebra().Contains("^XA^FDFila " & vMarca & "^FS^XZ")))
+
+            ' 1: ping, then TCP to the address and port typed on the screen.
+            vPrinterDireta = 1
+            f.TextBox3.Text = "^XA^FDTcp " & vMarca & "^FS^XZ"
+            f.txtIP.Text = "127.0.0.1"
+            f.TxtPorta.Text = "9100"
+            f.Button21.PerformClick()
+            Assert.True(Espera(Function() Zebra().Contains("^XA^FDTcp " & vMarca & "^FS^XZ")))
+        Finally
+            vPrinterDireta = vDireta
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NovoLayoutGuardaOZplQueODesignerImprime()
+        Prepara()
+        Executa("delete from etiquetas where Nome = 'TDesigner'")
+        For Each vArquivo As String In IO.Directory.GetFiles(vPastaEtiquetas, "TDesigner.*")
+            IO.File.Delete(vArquivo)
+        Next
+        Dim f As New FrmAddLayout
+        f.Show()
+        Seleciona(f.CbSoftware, 1)
+        f.TxtNome.Text = "TDesigner"
+        f.TxtArquivoZebra.Text = "TDesigner"
+        ' New from the template: the designer stand-in opens the copy and prints it to TDesigner.prn.
+        Dim vMsg = ComMsgBox(Sub()
+                                 f.RadioButton1.Checked = True
+                                 f.Button2.PerformClick()
+                                 f.Button3.PerformClick()
+                             End Sub, "OK")
+        Assert.Empty(vMsg)
+        Dim vModelo As String = IO.File.ReadAllText(Application.StartupPath & "/Label_Padrao.lbl")
+        Assert.Equal(vModelo, Valor("select CodZPL from etiquetas where Nome = 'TDesigner'"))
+        Assert.Equal("TDesigner.lbl", Valor("select LocalArquivo from etiquetas where Nome = 'TDesigner'"))
+    End Sub
+
+    <Fact>
+    Public Sub CarregamentoRegistraALeituraDoLeitorDeRede()
+        Prepara()
+        Executa("delete expedicaomov from expedicaomov join expedicao using (idExpedicao) where NumeroRomaneio = 'TLEITOR'")
+        Executa("delete from expedicao where NumeroRomaneio = 'TLEITOR'")
+        Dim vId As Long = Insere("insert into expedicao (DataHora, NumeroRomaneio, idStatusExpedicao) values (now(), 'TLEITOR', 1)")
+        Dim vCodigo As String = "TR" & Now.ToString("yyMMddHHmmssfff") & "01"
+        Dim f As New FrmExpedicao
+        f.Show()
+        CarregaRomaneio(f, vId)
+        f.BtStart.PerformClick()
+        Try
+            Using vLeitor As New IO.StreamWriter(New IO.FileStream(Dev & "leitor-rede", IO.FileMode.Open, IO.FileAccess.Write))
+                vLeitor.WriteLine(vCodigo)
+            End Using
+            Assert.True(Espera(Function() Valor("select idExpedicao from expedicaomov where Etiqueta = '" & vCodigo & "'") IsNot Nothing))
+            Assert.Equal(CInt(vId), CInt(Valor("select idExpedicao from expedicaomov where Etiqueta = '" & vCodigo & "'")))
+        Finally
+            f.BtStart.PerformClick()
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CarregamentoPelaPlacaEPeloLeitorSerial()
+        Prepara()
+        Executa("delete expedicaomov from expedicaomov join expedicao using (idExpedicao) where NumeroRomaneio = 'TSERIAL'")
+        Executa("delete from expedicao where NumeroRomaneio = 'TSERIAL'")
+        Dim vId As Long = Insere("insert into expedicao (DataHora, NumeroRomaneio, idStatusExpedicao) values (now(), 'TSERIAL', 1)")
+        Dim vCodigo As String = "TS" & Now.ToString("yyMMddHHmmssfff") & "01"
+        Dim vLog As Integer = If(IO.File.Exists(Dev & "placa.log"), IO.File.ReadAllText(Dev & "placa.log").Length, 0)
+        Dim f As New FrmExpedicao
+        f.Show()
+        CarregaRomaneio(f, vId)
+        f.BtStart.PerformClick()
+        Try
+            ' The board records the start signal and answers its status: output 1 (line) on.
+            Assert.True(Espera(Function() f.Ck01.Checked))
+            Assert.Equal("A" & vbLf, IO.File.ReadAllText(Dev & "placa.log").Substring(vLog))
+            Using vLeitor As New IO.StreamWriter(New IO.FileStream(Dev & "leitor", IO.FileMode.Open, IO.FileAccess.Write))
+                vLeitor.WriteLine(vCodigo)
+            End Using
+            Assert.True(Espera(Function() Valor("select idExpedicao from expedicaomov where Etiqueta = '" & vCodigo & "'") IsNot Nothing))
+        Finally
+            f.BtStart.PerformClick()
+            f.Close()
+        End Try
+    End Sub
+End Class
