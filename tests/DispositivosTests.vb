@@ -74,6 +74,47 @@ Public Class DispositivosTests
     End Sub
 
     <Fact>
+    Public Sub LayoutConvertidoGuardaOsBytesEImprimeOZplOriginal()
+        Prepara()
+        Executa("delete from etiquetas where Nome = 'TConvert'")
+        For Each vArquivo As String In IO.Directory.GetFiles(vPastaEtiquetas, "TConvert.*")
+            IO.File.Delete(vArquivo)
+        Next
+        Dim vModelo As String = IO.File.ReadAllText(Application.StartupPath & "/Label_Padrao.lbl")
+        Dim vDireta As Integer = vPrinterDireta
+        vIsConvertZPL = 1
+        Try
+            Dim a As New FrmAddLayout
+            a.Show()
+            Seleciona(a.CbSoftware, 1)
+            a.TxtNome.Text = "TConvert"
+            a.TxtArquivoZebra.Text = "TConvert"
+            ComMsgBox(Sub()
+                          a.RadioButton1.Checked = True
+                          a.Button2.PerformClick()
+                          a.Button3.PerformClick()
+                      End Sub, "OK")
+            ' Stored as each byte's binary digits: "^X" is 0x5E 0x58.
+            Dim vGuardado As String = Valor("select CodZPL from etiquetas where Nome = 'TConvert'")
+            Assert.StartsWith("01011110 01011000 ", vGuardado)
+
+            Dim f As New FrmLayout
+            f.Show()
+            Seleciona(f.CbEtiqueta, Valor("select idEtiquetas from etiquetas where Nome = 'TConvert'"))
+            Assert.Equal(vGuardado, f.TextBox3.Text)
+            Dim vAntes As Integer = Zebra().Length
+            vPrinterDireta = 0
+            f.Button21.PerformClick()
+            Assert.True(Espera(Function() Zebra().Length >= vAntes + vModelo.Length))
+            Assert.Equal(vModelo, Zebra().Substring(vAntes, vModelo.Length))
+            f.Close()
+        Finally
+            vIsConvertZPL = 0
+            vPrinterDireta = vDireta
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CarregamentoRegistraALeituraDoLeitorDeRede()
         Prepara()
         Executa("delete expedicaomov from expedicaomov join expedicao using (idExpedicao) where NumeroRomaneio = 'TLEITOR'")
