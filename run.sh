@@ -83,7 +83,7 @@ case "${1:-}" in
     cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* tests/bin/Debug/net48/
     pasta tests/bin/Debug/net48
     cd tests/bin/Debug/net48
-    xvfb-run -a mono xunit.console.exe NorviNo.Tests.dll -parallel none -noappdomain -xml ../../results.xml
+    xvfb-run -a mono xunit.console.exe NorviNo.Tests.dll -parallel none -noappdomain -xml ../../results.xml ${XARGS:-}
     ;;
   start)
     db

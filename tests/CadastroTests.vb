@@ -317,3 +317,31 @@ Public Class SoftDesignerTests
         f.Close()
     End Sub
 End Class
+
+Public Class LayoutTests
+
+    <Fact>
+    Public Sub LayoutGuardaOZplEditadoESaiComCamposEArquivos()
+        Prepara()
+        Dim vNome As String = "TLay" & Now.Ticks Mod 1000000
+        Dim vId As Long = Insere("insert into etiquetas (Nome, CodZPL) values ('" & vNome & "', '^XA^XZ')")
+        Executa("insert into etiquetasmov (idEtiquetas, Campo) values (" & vId & ", 'lote')")
+        IO.File.WriteAllText(vPastaEtiquetas & "/" & vNome & ".lbl", "^XA^XZ")
+        IO.File.WriteAllText(vPastaEtiquetas & "/" & vNome & ".zpl", "^XA^XZ")
+        Dim f As New FrmLayout
+        f.Show()
+        Seleciona(f.CbEtiqueta, vId)
+        f.TextBox3.Text = "^XA^FD'novo'^FS^XZ"
+        f.BtSalvar.PerformClick()
+        Assert.Equal("^XA^FD'novo'^FS^XZ", Valor("select CodZPL from etiquetas where idEtiquetas = " & vId))
+        Assert.False(f.BtSalvar.Visible)
+
+        ComMsgBox(Sub() f.Button23.PerformClick(), "Yes", "OK")
+        Assert.Null(Valor("select idEtiquetas from etiquetas where idEtiquetas = " & vId))
+        Assert.Null(Valor("select idEtiquetas from etiquetasmov where idEtiquetas = " & vId))
+        Assert.False(IO.File.Exists(vPastaEtiquetas & "/" & vNome & ".lbl"))
+        Assert.False(IO.File.Exists(vPastaEtiquetas & "/" & vNome & ".zpl"))
+        Assert.DoesNotContain(f.CbEtiqueta.Items.Cast(Of CaricaCombo), Function(c) c.Valor.ToString = vId.ToString)
+        f.Close()
+    End Sub
+End Class

@@ -12,6 +12,8 @@ Public Module Comum
     ''' <summary>Loads the globals from Configuracao.xml as the program's start does.</summary>
     Public Sub Prepara()
         If vPronto Then Exit Sub
+        ' Mono's file dialog opens on the desktop folder and refuses to save while it is missing.
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         CarregaConfiguracao()
         vUtente = "admin"
         vNivel = 4
@@ -64,21 +66,27 @@ Public Module Comum
         Dim vTextos As New List(Of String)
         Dim vVistos As New List(Of Form)
         Dim vTimer As New Timer With {.Interval = 50}
+        ' The newest form first, so a message box over a dialog is answered before the dialog; the
+        ' dialogs are handled through BeginInvoke, so that this tick returns and the next ones
+        ' answer what they open in turn.
         AddHandler vTimer.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms
+                                    For i As Integer = Application.OpenForms.Count - 1 To 0 Step -1
+                                        Dim f As Form = Application.OpenForms(i)
                                         If f.GetType.Name = "MessageBoxForm" Then
                                             vTextos.Add(Campo(f, "msgbox_text"))
                                             Dim vBotao As Button = Botao(f, eptBotoes)
                                             If vBotao IsNot Nothing Then vBotao.PerformClick() Else f.Close()
+                                            Exit For
+                                        ElseIf vVistos.Contains(f) Then
                                             Exit For
                                         ElseIf f.GetType.Name = "DialogForm" Then
                                             Dim vDialogo As Object = Campo(f, "owner")
                                             Campo(vDialogo, "fileNameComboBox").Text = ArquivoDialogo
                                             Campo(vDialogo, "openSaveButton").PerformClick()
                                             Exit For
-                                        ElseIf f.Modal AndAlso eptAoAbrir IsNot Nothing AndAlso Not vVistos.Contains(f) Then
+                                        ElseIf f.Modal AndAlso eptAoAbrir IsNot Nothing Then
                                             vVistos.Add(f)
-                                            eptAoAbrir(f)
+                                            f.BeginInvoke(Sub() eptAoAbrir(f))
                                             Exit For
                                         End If
                                     Next

@@ -50,6 +50,31 @@ Public Class DispositivosTests
     End Sub
 
     <Fact>
+    Public Sub ReimpressaoDoEstoqueChegaAZebraPelaFila()
+        Prepara()
+        Dim vEtiqueta As String = "RIM" & Now.ToString("yyMMddHHmmssfff") & "0"
+        Dim vZpl As String = "^XA^FDReimpressao " & vEtiqueta & "^FS^XZ"
+        Dim idP As Long = Insere("insert into produtos (Codigo, Descricao) values ('TRIMP', 'Reimpresso')")
+        Insere("insert into producao (DataHora, Etiqueta, idProduto, Conferido) values (now(), '" & vEtiqueta & "', " & idP & ", 1)")
+        Executa("insert into estoque (Etiqueta, IdProduto, DataHora) values ('" & vEtiqueta & "', " & idP & ", now())")
+        Executa("insert into producaozpl (Etiqueta, CodZPL) values ('" & vEtiqueta & "', '" & vZpl & "')")
+        Dim f As New FrmReportEstoque
+        f.Show()
+        Seleciona(f.CbProduto, idP)
+        f.Button2.PerformClick()
+        ComDialogo(Sub() ClicaCelula(f.C1F1, 1, 0),
+                   Sub(d)
+                       Dim i As FrmImpressoras = d
+                       Assert.Equal("Zebra1", i.CbPrinter1.Text)
+                       i.RbPrinterW.Checked = True
+                       i.BtProducaoManual.PerformClick()
+                   End Sub)
+        Assert.True(Espera(Function() Zebra().Contains(vZpl)))
+        Assert.NotNull(Valor("select idLogSoftware from logsoftware where Descricao = 'reimprimiu etiqueta de produto RG: " & vEtiqueta & "'"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub NovoLayoutGuardaOZplQueODesignerImprime()
         Prepara()
         Executa("delete from etiquetas where Nome = 'TDesigner'")

@@ -200,3 +200,28 @@ Public Class CategoriaTests
         ComMsgBox(Sub() f.Close(), "Yes", "OK")
     End Sub
 End Class
+
+Public Class EtiquetaProdutoTests
+
+    <Fact>
+    Public Sub ProdutoGuardaOLayoutEscolhidoEOLayoutSai()
+        Prepara()
+        Dim vCodigo As String = "ETQ" & Now.Ticks Mod 1000000
+        Dim idP As Long = Insere("insert into produtos (Codigo, Descricao) values ('" & vCodigo & "', 'Produto etiqueta')")
+        Dim idE As Long = Insere("insert into etiquetas (Nome, TipoEtiqueta, CodZPL) values ('L" & vCodigo & "', 2, '^XA^XZ')")
+        Dim f As New FrmAddProduto
+        f.Show()
+        f.TxtCodProd.Text = vCodigo
+        Tecla(f.TxtCodProd, Chr(13))
+        f.BtEditar.PerformClick()
+        Seleciona(f.CbEtiqueta, idE)
+        ComMsgBox(Sub() f.BtEditar.PerformClick(), "OK")
+        Assert.Equal(CInt(idE), CInt(Valor("select idEtiquetas from produtos where idProduto = " & idP)))
+
+        f.BtEditar.PerformClick()
+        ComMsgBox(Sub() f.Button23.PerformClick(), "Yes", "OK")
+        Assert.Null(Valor("select idEtiquetas from etiquetas where idEtiquetas = " & idE))
+        Assert.DoesNotContain(f.CbEtiqueta.Items.Cast(Of CaricaCombo), Function(c) c.Valor.ToString = idE.ToString)
+        ComMsgBox(Sub() f.Close(), "Yes", "OK")
+    End Sub
+End Class
