@@ -57,3 +57,31 @@ Public Class TelasTests
         f.Close()
     End Sub
 End Class
+
+Public Class UsuariosExcluirTests
+
+    <Fact>
+    Public Sub ExcluiUsuarioMasNuncaOUltimoAdministrador()
+        Prepara()
+        ' Only admin stays at level 4, and the users that other tests leave are dropped.
+        Executa("delete from usuarios where Usuario <> 'admin'")
+        Dim f As New FrmUsuarios
+        f.Show()
+        Dim vMsg = ComMsgBox(Sub() ClicaCelula(f.C1F1, Linha(f, "admin"), 0), "No", "OK")
+        Assert.Contains("Impossivel cancelar o único administrador", vMsg)
+        Assert.NotNull(Valor("select idUsuario from usuarios where Usuario = 'admin'"))
+
+        Executa("insert into usuarios (Usuario, nivel) values ('adm2', 4)")
+        f.Close()
+        f = New FrmUsuarios
+        f.Show()
+        ComMsgBox(Sub() ClicaCelula(f.C1F1, Linha(f, "adm2"), 0), "Yes")
+        Assert.Null(Valor("select idUsuario from usuarios where Usuario = 'adm2'"))
+        Assert.Equal(2, f.C1F1.Rows.Count)
+        f.Close()
+    End Sub
+
+    Private Function Linha(ByVal eptForm As FrmUsuarios, ByVal eptUsuario As String) As Integer
+        Return Enumerable.Range(1, eptForm.C1F1.Rows.Count - 1).First(Function(r) eptForm.C1F1(r, 2) = eptUsuario)
+    End Function
+End Class
