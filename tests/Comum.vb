@@ -59,7 +59,8 @@ Public Module Comum
 
     ''' <summary>
     ''' Runs the action and clicks the button whose text is one of eptBotoes on every message box
-    ''' that it shows (Mono's MessageBoxForm), gives ArquivoDialogo to a file dialog, and hands each
+    ''' that it shows (Mono's MessageBoxForm), gives ArquivoDialogo to a file dialog, accepts any other
+    ''' common dialog (e.g. the print dialog), and hands each
     ''' other dialog that opens to eptAoAbrir once; returns the texts of the message boxes.
     ''' </summary>
     Public Function ComDialogo(ByVal eptAcao As Action, ByVal eptAoAbrir As Action(Of Form), ParamArray eptBotoes() As String) As List(Of String)
@@ -81,8 +82,12 @@ Public Module Comum
                                             Exit For
                                         ElseIf f.GetType.Name = "DialogForm" Then
                                             Dim vDialogo As Object = Campo(f, "owner")
-                                            Campo(vDialogo, "fileNameComboBox").Text = ArquivoDialogo
-                                            Campo(vDialogo, "openSaveButton").PerformClick()
+                                            If TypeOf vDialogo Is FileDialog Then
+                                                Campo(vDialogo, "fileNameComboBox").Text = ArquivoDialogo
+                                                Campo(vDialogo, "openSaveButton").PerformClick()
+                                            Else
+                                                f.AcceptButton.PerformClick()
+                                            End If
                                             Exit For
                                         ElseIf f.Modal AndAlso eptAoAbrir IsNot Nothing Then
                                             vVistos.Add(f)

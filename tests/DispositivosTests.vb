@@ -75,6 +75,26 @@ Public Class DispositivosTests
     End Sub
 
     <Fact>
+    Public Sub ImprimirReportGeraUmPdfNaFilaPadrao()
+        Prepara()
+        Dim vPasta As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "PDF")
+        IO.Directory.CreateDirectory(vPasta)
+        Dim vAntes As Integer = IO.Directory.GetFiles(vPasta).Length
+        Dim r As New FrmCreateReport
+        r.Show()
+        r.CbTabella.SelectedItem = "statusop"
+        ComDialogo(Sub() r.Button1.PerformClick(),
+                   Sub(d)
+                       ' The preview's Imprimir, then the print dialog's OK, print to the default queue.
+                       Dim vBarra As ToolStrip = CType(d, FrmStampaReport).ppv.Controls.OfType(Of ToolStrip).First()
+                       vBarra.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "Imprimir").PerformClick()
+                       d.Close()
+                   End Sub)
+        Assert.True(Espera(Function() IO.Directory.GetFiles(vPasta).Length > vAntes))
+        r.Close()
+    End Sub
+
+    <Fact>
     Public Sub NovoLayoutGuardaOZplQueODesignerImprime()
         Prepara()
         Executa("delete from etiquetas where Nome = 'TDesigner'")
