@@ -105,6 +105,16 @@ Public Module Comum
         Return vTextos
     End Function
 
+    ''' <summary>Types a text into an InputBox and presses OK.</summary>
+    Public Sub Responde(ByVal eptDialogo As Form, ByVal eptTexto As String)
+        For Each c As Control In eptDialogo.Controls
+            If TypeOf c Is TextBox Then c.Text = eptTexto
+        Next
+        For Each c As Control In eptDialogo.Controls
+            If TypeOf c Is Button AndAlso c.Text = "OK" Then CType(c, Button).PerformClick()
+        Next
+    End Sub
+
     ''' <summary>Loads a manifest into FrmExpedicao through its Pesquisar button and FrmRomaneios.</summary>
     Public Sub CarregaRomaneio(ByVal eptForm As FrmExpedicao, ByVal eptId As Long)
         ComDialogo(Sub() eptForm.Button1.PerformClick(),

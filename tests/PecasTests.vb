@@ -176,15 +176,7 @@ Public Class CategoriaTests
         Dim f As New FrmAddProduto
         f.Show()
         f.BtAdicionar.PerformClick()
-        ComDialogo(Sub() f.Button5.PerformClick(),
-                   Sub(d)
-                       For Each c As Control In d.Controls
-                           If TypeOf c Is TextBox Then c.Text = vNome
-                       Next
-                       For Each c As Control In d.Controls
-                           If TypeOf c Is Button AndAlso c.Text = "OK" Then CType(c, Button).PerformClick()
-                       Next
-                   End Sub)
+        ComDialogo(Sub() f.Button5.PerformClick(), Sub(d) Responde(d, vNome))
         Dim idCat As Long = Valor("select idCategoria from categoria where descricao = '" & vNome & "'")
         Executa("insert into produtos (Codigo, idCategoria) values ('TCAT', " & idCat & ")")
         Seleciona(f.CbCategoria, idCat)

@@ -20,16 +20,6 @@ Friend Module ProducaoComum
                    End Sub)
     End Sub
 
-    ''' <summary>Types a text into an InputBox and presses OK.</summary>
-    Public Sub Responde(ByVal eptDialogo As Form, ByVal eptTexto As String)
-        For Each c As Control In eptDialogo.Controls
-            If TypeOf c Is TextBox Then c.Text = eptTexto
-        Next
-        For Each c As Control In eptDialogo.Controls
-            If TypeOf c Is Button AndAlso c.Text = "OK" Then CType(c, Button).PerformClick()
-        Next
-    End Sub
-
     Public Function Motivo() As Long
         Return Insere("insert into motivosbloqueio (CodBloqueio, Descricao) values (" & (Now.Ticks Mod 100000) & ", 'Motivo " & Now.Ticks & "')")
     End Function
