@@ -20,6 +20,27 @@ Public Class DispositivosTests
         Return If(IO.File.Exists(Dev & "zebra.zpl"), IO.File.ReadAllText(Dev & "zebra.zpl"), "")
     End Function
 
+    ''' <summary>
+    ''' Makes layout eptNome in FrmAddLayout, new from the template with designer row 1: the designer
+    ''' stand-in opens the copy and prints it to eptNome.prn. Returns the message boxes' texts.
+    ''' </summary>
+    Private Function NovoLayout(ByVal eptNome As String) As List(Of String)
+        Executa("delete from etiquetas where Nome = '" & eptNome & "'")
+        For Each vArquivo As String In IO.Directory.GetFiles(vPastaEtiquetas, eptNome & ".*")
+            IO.File.Delete(vArquivo)
+        Next
+        Dim f As New FrmAddLayout
+        f.Show()
+        Seleciona(f.CbSoftware, 1)
+        f.TxtNome.Text = eptNome
+        f.TxtArquivoZebra.Text = eptNome
+        Return ComMsgBox(Sub()
+                             f.RadioButton1.Checked = True
+                             f.Button2.PerformClick()
+                             f.Button3.PerformClick()
+                         End Sub, "OK")
+    End Function
+
     <Fact>
     Public Sub ImpressaoDeTesteDoLayoutChegaAZebraPelaFilaEPorTcp()
         Prepara()
@@ -97,22 +118,7 @@ Public Class DispositivosTests
     <Fact>
     Public Sub NovoLayoutGuardaOZplQueODesignerImprime()
         Prepara()
-        Executa("delete from etiquetas where Nome = 'TDesigner'")
-        For Each vArquivo As String In IO.Directory.GetFiles(vPastaEtiquetas, "TDesigner.*")
-            IO.File.Delete(vArquivo)
-        Next
-        Dim f As New FrmAddLayout
-        f.Show()
-        Seleciona(f.CbSoftware, 1)
-        f.TxtNome.Text = "TDesigner"
-        f.TxtArquivoZebra.Text = "TDesigner"
-        ' New from the template: the designer stand-in opens the copy and prints it to TDesigner.prn.
-        Dim vMsg = ComMsgBox(Sub()
-                                 f.RadioButton1.Checked = True
-                                 f.Button2.PerformClick()
-                                 f.Button3.PerformClick()
-                             End Sub, "OK")
-        Assert.Empty(vMsg)
+        Assert.Empty(NovoLayout("TDesigner"))
         Dim vModelo As String = IO.File.ReadAllText(Application.StartupPath & "/Label_Padrao.lbl")
         Assert.Equal(vModelo, Valor("select CodZPL from etiquetas where Nome = 'TDesigner'"))
         Assert.Equal("TDesigner.lbl", Valor("select LocalArquivo from etiquetas where Nome = 'TDesigner'"))
@@ -121,24 +127,11 @@ Public Class DispositivosTests
     <Fact>
     Public Sub LayoutConvertidoGuardaOsBytesEImprimeOZplOriginal()
         Prepara()
-        Executa("delete from etiquetas where Nome = 'TConvert'")
-        For Each vArquivo As String In IO.Directory.GetFiles(vPastaEtiquetas, "TConvert.*")
-            IO.File.Delete(vArquivo)
-        Next
         Dim vModelo As String = IO.File.ReadAllText(Application.StartupPath & "/Label_Padrao.lbl")
         Dim vDireta As Integer = vPrinterDireta
         vIsConvertZPL = 1
         Try
-            Dim a As New FrmAddLayout
-            a.Show()
-            Seleciona(a.CbSoftware, 1)
-            a.TxtNome.Text = "TConvert"
-            a.TxtArquivoZebra.Text = "TConvert"
-            ComMsgBox(Sub()
-                          a.RadioButton1.Checked = True
-                          a.Button2.PerformClick()
-                          a.Button3.PerformClick()
-                      End Sub, "OK")
+            NovoLayout("TConvert")
             ' Stored as each byte's binary digits: "^X" is 0x5E 0x58.
             Dim vGuardado As String = Valor("select CodZPL from etiquetas where Nome = 'TConvert'")
             Assert.StartsWith("01011110 01011000 ", vGuardado)
