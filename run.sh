@@ -26,6 +26,9 @@ db() {
   # The root login that FrmDadosServer writes by default: root with its default password.
   mariadb -uroot -e "ALTER USER root@localhost IDENTIFIED VIA unix_socket OR mysql_native_password USING PASSWORD('DB_PASSWORD_PLACEHOLDER')"
   mariadb -uroot < db/schema.sql
+  # The account that FrmUtility's table fields (Button2) log in with, on the developer server.
+  mariadb -uroot -e "CREATE USER IF NOT EXISTS appuser@localhost IDENTIFIED BY 'DB_PASSWORD';
+    GRANT SELECT ON Dalnovio_Aplicador.* TO appuser@localhost"
   # The label designer row points at the designer stand-in's launcher.
   mariadb -uroot Dalnovio_Aplicador -e "INSERT INTO softdesigner (IdSoftDesigner, Descricao, Software,
     NomeFileZPL, LabelPadrao) VALUES (1, 'Zebra Designer', '$PWD/stubs/Designer/designer', 'Teste.zpl',
@@ -58,8 +61,8 @@ dispositivos() {
 inicia() { local n=$1; shift; "$@" >>$DEV/$n.out 2>&1 & echo $! >$DEV/$n.pid; }
 para() { for p in $DEV/*.pid; do if [ -e "$p" ]; then kill "$(cat "$p")" 2>/dev/null || true; rm -f "$p"; fi; done; }
 
-# The program's folder $1: the label template beside the program, and the serial ports in
-# Configuracao.xml set to the pty ends.
+# The program's folder $1: the label template beside the program, and in Configuracao.xml the
+# serial ports set to the pty ends and the developer server to this machine's MariaDB.
 pasta() {
   cp stubs/Designer/Label_Padrao.lbl "$1/"
   python3 - "$1/Configuracao.xml" $DEV <<'PY'
@@ -68,7 +71,8 @@ f, dev = sys.argv[1], sys.argv[2]
 raiz = ET.parse(f).getroot() if os.path.exists(f) else ET.Element("Configuracao")
 c = raiz.find("Conexoes")
 c = ET.SubElement(raiz, "Conexoes") if c is None else c
-for k, v in (("PortaSerialPlaca", dev + "/ttyPlaca"), ("PortaSerialBarcode", dev + "/ttyBarcode")):
+for k, v in (("PortaSerialPlaca", dev + "/ttyPlaca"), ("PortaSerialBarcode", dev + "/ttyBarcode"),
+             ("IpServidorDev", "localhost"), ("PortaServidorDev", "3306")):
     (c.find(k) if c.find(k) is not None else ET.SubElement(c, k)).text = v
 ET.ElementTree(raiz).write(f)
 PY

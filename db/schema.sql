@@ -280,7 +280,7 @@ CREATE TABLE IF NOT EXISTS produtos (
   Codigo         VARCHAR(50) NULL,
   CodigoERP      VARCHAR(50) NULL,
   Descricao      VARCHAR(255) NULL,
-  Descricao2     VARCHAR(255) NULL,
+  Descricao2     VARCHAR(255) NOT NULL DEFAULT '',
   Descricao3     VARCHAR(255) NULL,
   idCategoria    INT DEFAULT 0,
   idEmbalagem    INT DEFAULT 0,

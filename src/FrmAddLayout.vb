@@ -84,7 +84,7 @@ Public Class FrmAddLayout
 
 
             ' Stores the file name with the extension appended, matching the file copied above.
-            xSQL = "insert into Etiquetas (nome,CodZPL,LocalArquivo,IsTalvedex,TipoEtiqueta,idSoftDesigner) values ('" & DoubleApice(TxtNome.Text) & "','" & DoubleApice(xCodZPL) & "','" & DoubleApice(TxtArquivoZebra.Text) & xext & "'," & CType(CbTipoLayout.SelectedItem, CaricaCombo).Valor & "," & CType(CbTipoEtiqueta.SelectedItem, CaricaCombo).Valor & "," & CType(CbSoftware.SelectedItem, CaricaCombo).Valor & ")"
+            xSQL = "insert into Etiquetas (nome,CodZPL,LocalArquivo,IsTalvedex,TipoEtiqueta,idSoftDesigner) values ('" & DoubleApice(TxtNome.Text) & "','" & DoubleApice(xCodZPL.Replace("\", "\\")) & "','" & DoubleApice(TxtArquivoZebra.Text) & xext & "'," & CType(CbTipoLayout.SelectedItem, CaricaCombo).Valor & "," & CType(CbTipoEtiqueta.SelectedItem, CaricaCombo).Valor & "," & CType(CbSoftware.SelectedItem, CaricaCombo).Valor & ")"
             cn.Execute(xSQL)
             ' Layout type 2 ("Etiqueta Bartender Automation") always takes the field-copy path,
             ' even when Button5 was never used.

@@ -95,7 +95,7 @@ Public Class FrmAddMateriaPrima
 
 
             If System.IO.File.Exists(vFileFoto) Then
-                Me.C1Imagem.Image = System.Drawing.Image.FromFile(vFileFoto)
+                Me.C1Imagem.Image = System.Drawing.Image.FromFile(vFileFoto.Replace("\", IO.Path.DirectorySeparatorChar))
             Else
                 Me.C1Imagem.Image = Nothing
             End If
@@ -367,7 +367,7 @@ Public Class FrmAddMateriaPrima
     ''' the current record on screen.
     ''' </summary>
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtPesquisar.Click
-        vProdutoSel = 0
+        vMateriaPrimaSel = 0
         Dim xSG1 As Long = 0
         Dim f As New FrmMateriaPrima
         f.ShowDialog()

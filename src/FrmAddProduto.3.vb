@@ -90,7 +90,7 @@ Partial Public Class FrmAddProduto
             rsSaldo = Nothing
 
             If File.Exists(vFileFoto) Then
-                C1Imagem.Image = System.Drawing.Image.FromFile(vFileFoto)
+                C1Imagem.Image = System.Drawing.Image.FromFile(vFileFoto.Replace("\", IO.Path.DirectorySeparatorChar))
             Else
                 C1Imagem.Image = Nothing
             End If

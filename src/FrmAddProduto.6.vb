@@ -132,9 +132,9 @@ Partial Public Class FrmAddProduto
 
         If TxtCodigo.Text <> "" Then
             xCodProd = TxtCodigo.Text
-            ' When a code is typed, rows whose idProduto is null or 0 are returned along with the
-            ' rows matching that code.
-            xSQL = "select * from dadosAdd where Tabella = '" & DoubleApice(eptTAbella) & "' AND idProduto = '" & DoubleApice(xCodProd) & "' OR idproduto IS NULL OR idproduto = 0 order by descricao"
+            ' When a code is typed, the table's rows whose idProduto is null or 0 are returned along
+            ' with the rows matching that code.
+            xSQL = "select * from dadosAdd where Tabella = '" & DoubleApice(eptTAbella) & "' AND (idProduto = '" & DoubleApice(xCodProd) & "' OR idproduto IS NULL OR idproduto = 0) order by descricao"
         Else
             xSQL = "select * from dadosAdd where Tabella = '" & DoubleApice(eptTAbella) & "' order by descricao"
         End If
@@ -246,6 +246,7 @@ Partial Public Class FrmAddProduto
                 End If
                 Dim FrmMateriaP As New FrmMateriaPrima
                 FrmMateriaP.vBuscar = True
+                vMateriaPrimaSel = 0
                 FrmMateriaP.ShowDialog()
                 If vMateriaPrimaSel > 0 Then
                     Me.AddMovComposto(vMateriaPrimaSel)

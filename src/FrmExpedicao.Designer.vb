@@ -650,7 +650,6 @@ Partial Class FrmExpedicao
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(984, 35)
         Me.Panel3.TabIndex = 0
-        Me.Panel3.Visible = False
         '
         'Button2
         '
@@ -796,7 +795,6 @@ Partial Class FrmExpedicao
         Me.Panel4.Name = "Panel4"
         Me.Panel4.Size = New System.Drawing.Size(686, 166)
         Me.Panel4.TabIndex = 164
-        Me.Panel4.Visible = False
         '
         'C1F1
         '
@@ -987,7 +985,6 @@ Partial Class FrmExpedicao
         Me.LblTotale.Size = New System.Drawing.Size(73, 29)
         Me.LblTotale.TabIndex = 184
         Me.LblTotale.Text = "Total"
-        Me.LblTotale.Visible = False
         '
         'BtStart
         '

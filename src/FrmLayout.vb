@@ -986,7 +986,7 @@ Public Class FrmLayout
         Dim vSql As String
         ' Stores TextBox3 exactly as shown. In Conversor mode the box holds that encoded form, so
         ' the stored value stays in that form.
-        vSql = "update Etiquetas set CodZPL = '" & ModuloSupervisorio.DoubleApice(TextBox3.Text) & "'  where idEtiquetas = " & CType(CbEtiqueta.SelectedItem, CaricaCombo).Valor
+        vSql = "update Etiquetas set CodZPL = '" & ModuloSupervisorio.DoubleApice(TextBox3.Text.Replace("\", "\\")) & "'  where idEtiquetas = " & CType(CbEtiqueta.SelectedItem, CaricaCombo).Valor
         c.Execute(vSql)
         c.Close()
         c = Nothing
@@ -1135,7 +1135,7 @@ Public Class FrmLayout
                     ' Str writes a period as decimal separator and a leading space for
                     ' non-negative values. For example, Str(2.5) gives " 2.5", so the SQL text
                     ' does not depend on regional settings.
-                    sSql = "insert into Etiquetas (Nome,CodZPL,PesoMin,PesoMax,LocalArquivo,IsChrysler,TipoEtiqueta) values ('" & ModuloSupervisorio.DoubleApice(xNomeEtiq) & "','" & ModuloSupervisorio.DoubleApice(x2) & "'," & Str(xPesoMin) & "," & Str(xPesoMax) & ",'" & ModuloSupervisorio.DoubleApice(x5) & "'," & Str(x6) & "," & Str(x7) & ")"
+                    sSql = "insert into Etiquetas (Nome,CodZPL,PesoMin,PesoMax,LocalArquivo,IsChrysler,TipoEtiqueta) values ('" & ModuloSupervisorio.DoubleApice(xNomeEtiq) & "','" & ModuloSupervisorio.DoubleApice(x2.Replace("\", "\\")) & "'," & Str(xPesoMin) & "," & Str(xPesoMax) & ",'" & ModuloSupervisorio.DoubleApice(x5) & "'," & Str(x6) & "," & Str(x7) & ")"
                     c.Execute(sSql)
 
                     rs = New ADODB.Recordset

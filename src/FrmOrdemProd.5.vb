@@ -13,10 +13,8 @@ Partial Public Class FrmOrdemProd
         ' saves. Changing either caption text breaks the toggle.
         If BtEditar.Text = "Editar" Then
             If xIdOrdemProd > 0 Then
-                ' The guard tests the id held before this click, and only then is it replaced by
-                ' vOrdemSel. The order is reloaded before the status checks so that they see its
+                ' The order on screen is reloaded before the status checks so that they see its
                 ' stored values.
-                xIdOrdemProd = vOrdemSel
                 CarregaDadosOrdemProd(xIdOrdemProd)
                 ' Status limits apply only while CbStatus is disabled. Value 3 blocks editing
                 ' altogether. Value 2 locks the pallet quantity and the lot, and any other value

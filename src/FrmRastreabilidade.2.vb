@@ -35,9 +35,9 @@ Partial Public Class FrmRastreabilidade
         Dim rs As Recordset
         cn = ConectarDB()
         rs = New Recordset
-        ' Lists only tables in the connected schema whose names start with ProducaoArc; each name
-        ' is both the text and the value.
-        sSql = "SELECT table_name FROM information_schema.tables where TABLE_SCHEMA = '" & DoubleApice(xBancoDeDados) & "' and table_name Like 'ProducaoArc%'"
+        ' Lists only tables in the connected schema whose names start with ProducaoArc, in name
+        ' order; each name is both the text and the value.
+        sSql = "SELECT table_name FROM information_schema.tables where TABLE_SCHEMA = '" & DoubleApice(xBancoDeDados) & "' and table_name Like 'ProducaoArc%' order by table_name"
 
         rs.Open(sSql, cn, CursorTypeEnum.adOpenKeyset)
         ' With no matching rows the loop is skipped and the combo gets only the entries added

@@ -132,12 +132,12 @@ Partial Public Class FrmRastreabilidade
                     rs.Close()
                     rs = Nothing
                     rs = New ADODB.Recordset
-                    xz = "select ordemprod.*,produtos.codigo,produtos.descricao,produtos.validade from ordemprod inner join produtos on ordemprod.idproduto = produtos.idproduto where idordemprod = " & Str(CodOrdemProd)
+                    xz = "select ordemprod.*,produtos.codigo,produtos.descricao as DescricaoProduto,produtos.validade from ordemprod inner join produtos on ordemprod.idproduto = produtos.idproduto where idordemprod = " & Str(CodOrdemProd)
                     rs.Open(xz, cn, 1, -1)
                     If rs.RecordCount > 0 Then
                         CodEtiqueta = IIf(IsDBNull(rs.Fields("IdEtiquetas").Value) = True, 0, rs.Fields("IdEtiquetas").Value)
                         CodProd = IIf(IsDBNull(rs.Fields("Codigo").Value) = True, "", rs.Fields("Codigo").Value)
-                        CodDescr = IIf(IsDBNull(rs.Fields("Descricao").Value) = True, "", rs.Fields("Descricao").Value)
+                        CodDescr = IIf(IsDBNull(rs.Fields("DescricaoProduto").Value) = True, "", rs.Fields("DescricaoProduto").Value)
                         OP = IIf(IsDBNull(rs.Fields("NumeroOP").Value) = True, "", rs.Fields("NumeroOP").Value)
                         Lote = IIf(IsDBNull(rs.Fields("Lote").Value) = True, "", rs.Fields("Lote").Value)
                         xval = IIf(IsDBNull(rs.Fields("validade").Value) = True, 0, rs.Fields("validade").Value)

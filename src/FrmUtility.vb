@@ -116,9 +116,9 @@ Public Class FrmUtility
 		Dim xFields As String
 
 		Try
-			' This connects to a fixed server and port rather than vServidor, so the fields listed
-			' come from that server's copy of xBancoDeDados.
-			stringdiconexao = "Driver={mysql odbc 5.1 driver};port=3307;server=devpc.example;uid=appuser;password=DB_PASSWORD;"
+			' This connects to the developer server of the settings rather than vServidor, so the
+			' fields listed come from that server's copy of xBancoDeDados.
+			stringdiconexao = "Driver={mysql odbc 5.1 driver};port=" & xPortaServidorDev & ";server=" & xIpServidorDev & ";uid=appuser;password=DB_PASSWORD;"
 			cn = New ADODB.Connection
 			cn.ConnectionString = stringdiconexao
 			cn.CursorLocation = ADODB.CursorLocationEnum.adUseClient

@@ -14,6 +14,9 @@ Public Module ModuloSupervisorio
     Public xPortaMySQL As String
     Public xDriverMySQL As String
     Public xPasswordMySQL As String
+    ' The developer server of FrmUtility's table fields
+    Public xIpServidorDev As String
+    Public xPortaServidorDev As String
 
     ' Session
     Public vUtente As String = ""
@@ -97,6 +100,8 @@ Public Module ModuloSupervisorio
         xPasswordMySQL = crypt64.Decrypt(LeggeConfig("PasswordMySQL", crypt64.Encrypt("DB_PASSWORD_PLACEHOLDER", "ENCRYPTION_KEY_PLACEHOLDER")), "ENCRYPTION_KEY_PLACEHOLDER")
         vDataBaseTipo = LeggeConfig("DataBaseTipo", "MySQL")
         vServidor = xIpServidor
+        xIpServidorDev = LeggeConfig("IpServidorDev", "devpc.example")
+        xPortaServidorDev = LeggeConfig("PortaServidorDev", "3307")
 
         vPastaEtiquetas = LeggeConfig("PastaEtiquetas", Application.StartupPath & "\Etiquetas")
         PastaImagens = LeggeConfig("PastaImagens", Application.StartupPath & "\Imagens")

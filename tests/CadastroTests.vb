@@ -5,6 +5,7 @@ Public Class DadosAdicionaisProdutoTests
         Prepara()
         Dim vNome As String = "cp" & Now.Ticks Mod 10000000
         Dim idP As Long = Insere("insert into produtos (Codigo, Descricao) values ('" & vNome & "', 'Produto campos')")
+        Dim idOP As Long = Insere("insert into dadosadd (Tabella, NomeCampo, Descricao) values ('Producao', 'op" & vNome & "', 'Campo da O.P.')")
         Dim f As New FrmAddProduto
         f.Show()
         f.TxtCodProd.Text = vNome
@@ -33,6 +34,8 @@ Public Class DadosAdicionaisProdutoTests
         f.TxtCodProd.Text = vNome
         Tecla(f.TxtCodProd, Chr(13))
         Assert.Equal("L-123", f.C1F3(Linha(f.C1F3, idD), 3))
+        Assert.Equal(-1, Linha(f.C1F3, idOP))
+        Executa("delete from dadosadd where idDadosAdd = " & idOP)
 
         Executa("insert into etiquetasmov (Origem, CampoInterno) values ('produtos', '" & vNome & "')")
         vMsg = ComMsgBox(Sub() ClicaCelula(f.C1F3, Linha(f.C1F3, idD), 0), "OK")
@@ -84,6 +87,8 @@ Public Class ComposicaoCustoTests
                        ClicaCelula(m.C1F1, 1, 3)
                        m.Button1.PerformClick()
                    End Sub)
+        ' A picker closed without a choice adds nothing.
+        ComDialogo(Sub() ClicaCelula(f.C1F1, 0, 0), Sub(d) d.Close())
         Assert.Equal(1.0, CDbl(Valor("select Quant from produtocomposto where idProduto = " & idP & " and idMateriaPrima = " & idA)))
         Assert.Equal(3, f.C1F1.Rows.Count)
         Assert.Equal(vCod & "A", f.C1F1(2, 2))
@@ -131,6 +136,13 @@ Public Class MateriaPrimaTests
 
         f = New FrmAddMateriaPrima
         f.Show()
+        ' A pick made elsewhere (a product's bill of materials) leaves vMateriaPrimaSel set; a search
+        ' closed without a choice keeps the empty screen.
+        vMateriaPrimaSel = idM
+        ComDialogo(Sub() f.BtPesquisar.PerformClick(), Sub(d) d.Close())
+        Assert.Equal("", f.TxtCodigo.Text)
+        Foto(vCod & ".png")
+        Executa("update materiaprima set imagem = '" & vCod & ".png' where idMateriaPrima = " & idM)
         Dim vLinhas As Integer
         ComDialogo(Sub() f.BtPesquisar.PerformClick(),
                    Sub(d)
@@ -143,6 +155,7 @@ Public Class MateriaPrimaTests
         Assert.Equal(2, vLinhas)
         Assert.Equal(vCod, f.TxtRefer.Text)
         Assert.Equal(idF, CLng(CType(f.CbFornecedor.SelectedItem, CaricaCombo).Valor))
+        Assert.NotNull(f.C1Imagem.Image)
 
         f.BtEditar.PerformClick()
         f.TxtDescriz.Text = "Farinha fina " & vCod
@@ -236,7 +249,7 @@ Public Class LayoutXmlTests
     Public Sub LayoutExportadoVoltaComoNovoLayoutComOsCampos()
         Prepara()
         Dim vNome As String = "Xml" & Now.Ticks Mod 10000000
-        Dim idE As Long = Insere("insert into etiquetas (Nome, CodZPL, PesoMin, PesoMax, LocalArquivo, IsChrysler, TipoEtiqueta) values ('" & vNome & "', '^XA^FD@lote@^FS^XZ', 1.5, 30, '" & vNome & ".lbl', 1, 2)")
+        Dim idE As Long = Insere("insert into etiquetas (Nome, CodZPL, PesoMin, PesoMax, LocalArquivo, IsChrysler, TipoEtiqueta) values ('" & vNome & "', '^XA^FH\\^FD@lote@^FS^XZ', 1.5, 30, '" & vNome & ".lbl', 1, 2)")
         Executa("insert into etiquetasmov (idEtiquetas, Campo, CampoTipo, Formato, CampoZPL, Origem, CampoInterno) values (" & idE & ", 'Lote', 'String', 'x5', '@lote@', 'producao', 'oplote')")
         Dim f As New FrmLayout
         f.Show()
@@ -249,11 +262,11 @@ Public Class LayoutXmlTests
         Assert.Contains("Existe ja uma etiqueta com o nome: " & vNome & ", Quer continuar?", vMsg)
         Dim idNovo As Long = Valor("select max(idEtiquetas) from etiquetas where Nome = '" & vNome & "'")
         Assert.NotEqual(idE, idNovo)
-        Assert.Equal("^XA^FD@lote@^FS^XZ|1.5|30|" & vNome & ".lbl|1|2", Valor("select concat_ws('|', CodZPL, PesoMin, PesoMax, LocalArquivo, IsChrysler, TipoEtiqueta) from etiquetas where idEtiquetas = " & idNovo))
+        Assert.Equal("^XA^FH\^FD@lote@^FS^XZ|1.5|30|" & vNome & ".lbl|1|2", Valor("select concat_ws('|', CodZPL, PesoMin, PesoMax, LocalArquivo, IsChrysler, TipoEtiqueta) from etiquetas where idEtiquetas = " & idNovo))
         Assert.Equal("Lote|String|x5|@lote@|producao|oplote", Valor("select concat_ws('|', Campo, CampoTipo, Formato, CampoZPL, Origem, CampoInterno) from etiquetasmov where idEtiquetas = " & idNovo))
         Assert.Equal(idNovo, CLng(CType(f.CbEtiqueta.SelectedItem, CaricaCombo).Valor))
         Assert.Equal(2, f.C1F2.Rows.Count)
-        Assert.Equal("^XA^FD@lote@^FS^XZ", f.TextBox3.Text)
+        Assert.Equal("^XA^FH\^FD@lote@^FS^XZ", f.TextBox3.Text)
         f.Close()
         IO.File.Delete(ArquivoDialogo)
     End Sub
@@ -331,9 +344,9 @@ Public Class LayoutTests
         Dim f As New FrmLayout
         f.Show()
         Seleciona(f.CbEtiqueta, vId)
-        f.TextBox3.Text = "^XA^FD'novo'^FS^XZ"
+        f.TextBox3.Text = "^XA^FH\^FD'novo'^FS^XZ"
         f.BtSalvar.PerformClick()
-        Assert.Equal("^XA^FD'novo'^FS^XZ", Valor("select CodZPL from etiquetas where idEtiquetas = " & vId))
+        Assert.Equal("^XA^FH\^FD'novo'^FS^XZ", Valor("select CodZPL from etiquetas where idEtiquetas = " & vId))
         Assert.False(f.BtSalvar.Visible)
 
         ComMsgBox(Sub() f.Button23.PerformClick(), "Yes", "OK")

@@ -47,6 +47,14 @@ Public Module Comum
         cn.Close()
     End Function
 
+    ''' <summary>Writes a small PNG picture eptNome into the images folder, as the screens store it.</summary>
+    Public Sub Foto(ByVal eptNome As String)
+        Using vBmp As New Drawing.Bitmap(2, 2), vPng As New IO.MemoryStream
+            vBmp.Save(vPng, Drawing.Imaging.ImageFormat.Png)
+            IO.File.WriteAllBytes(PastaImagens & "\" & eptNome, vPng.ToArray)
+        End Using
+    End Sub
+
     Public Sub Executa(ByVal eptSql As String)
         Dim cn As ADODB.Connection = ConectarDB()
         cn.Execute(eptSql)

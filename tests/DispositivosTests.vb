@@ -96,6 +96,29 @@ Public Class DispositivosTests
     End Sub
 
     <Fact>
+    Public Sub ReimpressaoRefeitaPeloLayoutDaOPLevaODoProduto()
+        Prepara()
+        Dim vEtiqueta As String = "RLY" & Now.ToString("yyMMddHHmmssfff") & "0"
+        Dim idP As Long = Insere("insert into produtos (Codigo, Descricao) values ('TRLY', 'Queijo " & vEtiqueta & "')")
+        Dim idE As Long = Insere("insert into etiquetas (Nome, CodZPL) values ('TRLY', '^XA^FD@rg@ @produto@^FS^XZ')")
+        Dim idOp As Long = Insere("insert into ordemprod (NumeroOP, Descricao, DataOP, idProduto, IdEtiquetas) values ('OPRLY', 'OP queijo', now(), " & idP & ", " & idE & ")")
+        Executa("insert into producaoarc (DataHora, Etiqueta, idProduto, IdOrdemProd, Conferido) values (now(), '" & vEtiqueta & "', " & idP & ", " & idOp & ", 1)")
+        Dim f As New FrmRastreabilidade
+        f.Show()
+        f.DtAl.Value = Now.AddMinutes(1)
+        Seleciona(f.CbProduto, idP)
+        Seleciona(f.CbTabella, "producaoarc")
+        f.Button2.PerformClick()
+        ComDialogo(Sub() ClicaCelula(f.C1F1, 1, 0),
+                   Sub(d)
+                       CType(d, FrmImpressoras).RbPrinterW.Checked = True
+                       CType(d, FrmImpressoras).BtProducaoManual.PerformClick()
+                   End Sub)
+        Assert.True(Espera(Function() Zebra().Contains("^XA^FD" & vEtiqueta & " Queijo " & vEtiqueta & "^FS^XZ")))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub ImprimirReportGeraUmPdfNaFilaPadrao()
         Prepara()
         Dim vPasta As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "PDF")
@@ -190,6 +213,8 @@ Public Class DispositivosTests
         Try
             ' The board records the start signal and answers its status: output 1 (line) on.
             Assert.True(Espera(Function() f.Ck01.Checked))
+            ' The scan box, the board's checks, the shipped labels and the total show.
+            Assert.True(f.TxtRG.Visible AndAlso f.Ck01.Visible AndAlso f.C1F1.Visible AndAlso f.LblTotale.Visible)
             Assert.Equal("A" & vbLf, IO.File.ReadAllText(Dev & "placa.log").Substring(vLog))
             Using vLeitor As New IO.StreamWriter(New IO.FileStream(Dev & "leitor", IO.FileMode.Open, IO.FileAccess.Write))
                 vLeitor.WriteLine(vCodigo)

@@ -86,13 +86,15 @@ Public Class PecasTelasTests
     Public Sub CodigoComEnterCarregaOProdutoOuAvisa()
         Prepara()
         Dim vCodigo As String = "ENT" & Now.Ticks Mod 1000000
-        Dim idP As Long = Insere("insert into produtos (Codigo, Descricao) values ('" & vCodigo & "', 'Produto por codigo')")
+        Foto(vCodigo & ".png")
+        Dim idP As Long = Insere("insert into produtos (Codigo, Descricao, imagem) values ('" & vCodigo & "', 'Produto por codigo', '" & vCodigo & ".png')")
         Dim f As New FrmAddProduto
         f.Show()
         f.TxtCodProd.Text = vCodigo
         Tecla(f.TxtCodProd, Chr(13))
         Assert.Equal(idP.ToString, f.TxtCodigo.Text)
         Assert.Equal("Produto por codigo", f.TxtDescriz.Text)
+        Assert.NotNull(f.C1Imagem.Image)
 
         f.TxtCodProd.Text = "NAOEXISTE"
         Dim vMsg = ComMsgBox(Sub() Tecla(f.TxtCodProd, Chr(13)), "OK")
@@ -127,6 +129,9 @@ Public Class PecasTelasTests
         Prepara()
         Dim u As New FrmUtility
         u.Show()
+        u.TxtTabella.Text = "statusop"
+        u.Button2.PerformClick()
+        Assert.Equal("idStatusOP,Status,", u.TxtFields.Text)
         u.TxtFields.Text = "^XA" & vbCrLf & "^FT300,600^A0B,42,42^FH\^FDTeste^FS" & vbCrLf & "^XZ"
         u.Button10.PerformClick()
         Assert.Contains("^FT203,406^A0B,28,28^FH", u.TextBox1.Text)

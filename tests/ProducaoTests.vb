@@ -46,6 +46,12 @@ Public Class OrdemProdTests
         Assert.Equal("OP" & Format(id, "00000000"), Valor("select NumeroOP from ordemprod where idOrdemProd = " & id))
         Assert.Equal("Ordem nova", Valor("select Descricao from ordemprod where idOrdemProd = " & id))
         Assert.Equal(idLinha, CLng(Valor("select idLinhaProd from ordemprod where idOrdemProd = " & id)))
+
+        ' Editar keeps the order on screen, whatever an earlier Pesquisar left in vOrdemSel.
+        vOrdemSel = NovaOP(1)
+        f.BtEditar.PerformClick()
+        Assert.Equal("Ordem nova", f.TxtDescriz.Text)
+        ComMsgBox(Sub() f.BtEditar.PerformClick(), "OK")
         f.Close()
     End Sub
 
@@ -346,11 +352,20 @@ Public Class RomaneioTests
         Assert.Contains("Codigo ERP ja existente", ComMsgBox(Sub() f.BtAdicionar.PerformClick(), "OK"))
         Assert.Equal("Salvar", f.BtAdicionar.Text)
 
+        Dim idTr As Long = Insere("insert into clientes (CodigoERP, RazaoSocial, IsTransportador) values ('T1', 'Transp " & vTicks & "', 1)")
+        ComDialogo(Sub() f.BtCercaTrasnp.PerformClick(),
+                   Sub(d)
+                       Dim c As FrmClientes = d
+                       c.TxtDescriz.Text = "Transp " & vTicks
+                       ClicaCelula(c.C1F1, 1, 3)
+                       c.Button1.PerformClick()
+                   End Sub)
         f.TxtCodERP.Text = "ERP" & vTicks
         ComMsgBox(Sub() f.BtAdicionar.PerformClick(), "OK")
         Assert.Equal("Adicionar", f.BtAdicionar.Text)
         Assert.Equal("ERP" & vTicks, Valor("select CodigoERP from expedicao where idExpedicao = " & idExp))
         Assert.Equal(idCli, CLng(Valor("select idClientes from expedicao where idExpedicao = " & idExp)))
+        Assert.Equal(idTr, CLng(Valor("select idTransportador from expedicao where idExpedicao = " & idExp)))
         Assert.Equal("ROM" & Format(idExp, "00000000"), Valor("select NumeroRomaneio from expedicao where idExpedicao = " & idExp))
         ComMsgBox(Sub() f.Close(), "OK")
     End Sub

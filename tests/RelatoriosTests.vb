@@ -44,6 +44,7 @@ Public Class RastreabilidadeRelatorioTests
         f.Show()
         f.DtAl.Value = Now.AddMinutes(1)
         Seleciona(f.CbProduto, idP)
+        Assert.Equal("producaoarc", CType(f.CbTabella.SelectedItem, CaricaCombo).Valor)
         Dim vTabelas = f.CbTabella.Items.Cast(Of CaricaCombo).Select(Function(c) c.Valor.ToString).ToList
         Assert.Contains("producaoarc", vTabelas)
         Assert.Contains("producaoarct", vTabelas)
@@ -201,7 +202,7 @@ Public Class RastreabilidadeRGTests
     Public Sub MecaluxPorStatusComDetalheDoBloqueio()
         Prepara()
         Dim n As Long = Now.Ticks Mod 100000000
-        Dim idP As Long = Insere("insert into produtos (Codigo, Descricao, Descricao2) values ('M" & n & "', 'Mecalux', 'sc')")
+        Dim idP As Long = Insere("insert into produtos (Codigo, Descricao) values ('M" & n & "', 'Mecalux')")
         Dim idMot As Long = Insere("insert into motivosbloqueio (CodBloqueio, Descricao) values (79, 'Contaminado')")
         Dim idOp As Long = Insere("insert into ordemprod (NumeroOP, DataOP) values ('OPM" & n & "', now())")
         Dim idBlq As Long = Insere("insert into bloqueios (DataHora, IdOrdemProd, IdMotivoBloqueio, Usuario, StatusBloqueio) values (now(), " & idOp & ", " & idMot & ", 'qualidade', 1)")
@@ -217,7 +218,7 @@ Public Class RastreabilidadeRGTests
         f.Button8.PerformClick()
         Assert.Equal(4, f.C1F3.Rows.Count)
         Assert.Equal(idBlqM.ToString.PadLeft(18, "0"c), f.C1F3(1, 2))
-        Assert.Equal("M" & n & " Mecalux sc", f.C1F3(1, 3))
+        Assert.Equal("M" & n & " Mecalux ", f.C1F3(1, 3))
         Assert.Equal(New String() {"Bloqueado", "Liberado", "Serial Inutilizado"}, Enumerable.Range(1, 3).Select(Function(r) CStr(f.C1F3(r, 5))).ToArray)
         Dim vBloqueio As String = f.C1F3(1, 8)
         Assert.StartsWith("Status: BLOQUEADO" & vbNewLine, vBloqueio)
