@@ -61,7 +61,7 @@ Public Class Encryption64
 
         Catch ex As Exception
 
-            Return (ex.Message)
+            Throw
 
         End Try
 
