@@ -18,7 +18,7 @@ Public Class FrmAddDadoAdicional
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim cn As ADODB.Connection
-        Dim rs As ADODB.Recordset
+        Dim rs As ADODB.Recordset = Nothing
         Dim sSQL As String
 
         If Me.TxtCampo.Text.Trim = "" Then
@@ -72,7 +72,10 @@ Public Class FrmAddDadoAdicional
             cn = Nothing
             Me.Close()
         Catch ex As Exception
-
+            MsgBox(ex.Message, vbCritical)
+        Finally
+            If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            If cn IsNot Nothing AndAlso cn.State <> ADODB.ObjectStateEnum.adStateClosed Then cn.Close()
         End Try
     End Sub
 
@@ -123,10 +126,10 @@ Public Class FrmAddDadoAdicional
                 Me.cbListaProdutos.DataSource = lista
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, vbCritical)
         End Try
 
-        rs.Close()
+        If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
         rs = Nothing
         cn.Close()
         cn = Nothing

@@ -17,6 +17,11 @@ Namespace ADODB
         adUseClient = 3
     End Enum
 
+    Public Enum ObjectStateEnum
+        adStateClosed = 0
+        adStateOpen = 1
+    End Enum
+
     Public Enum CommandTypeEnum
         adCmdText = 1
     End Enum
@@ -72,6 +77,12 @@ Namespace ADODB
             End If
             Db.Open()
         End Sub
+
+        Public ReadOnly Property State As ObjectStateEnum
+            Get
+                Return If(Db IsNot Nothing AndAlso Db.State = ConnectionState.Open, ObjectStateEnum.adStateOpen, ObjectStateEnum.adStateClosed)
+            End Get
+        End Property
 
         ''' <summary>Setting it after Open switches the connection to that database.</summary>
         Public Property DefaultDatabase As String
@@ -131,6 +142,9 @@ Namespace ADODB
         Private ReadOnly Rows As New List(Of Object())
         Private Position As Integer
 
+        ''' <summary>Open once its rows are read, closed again by Close.</summary>
+        Public Property State As ObjectStateEnum
+
         Public ReadOnly Property Fields As Fields
 
         Public Sub New()
@@ -165,6 +179,7 @@ Namespace ADODB
                         Rows.Add(row)
                     Loop
                     r.Close()
+                    State = ObjectStateEnum.adStateOpen
                     Return r.RecordsAffected
                 End Using
             End Using
@@ -193,6 +208,7 @@ Namespace ADODB
         Public Sub Close()
             Rows.Clear()
             Position = 0
+            State = ObjectStateEnum.adStateClosed
         End Sub
 
         ''' <summary>rs("name") is rs.Fields("name").</summary>
