@@ -125,6 +125,10 @@ Public Class FrmAddLayout
 
         Catch ex As Exception
             MsgBox("Erro: " & ex.Message)
+            If cn IsNot Nothing AndAlso cn.State <> 0 Then
+                cn.Close()
+            End If
+            cn = Nothing
 
         End Try
     End Sub
@@ -149,15 +153,16 @@ Public Class FrmAddLayout
             xFileZebra = openDlg.FileName
             TxtArquivoZebra.Text = openDlg.SafeFileName
             xDirectory = openDlg.InitialDirectory
+            Dim xext As String = Mid(xLabelPadrao, xLabelPadrao.Length - 3)
             If File.Exists(openDlg.FileName) Then
-                If Not File.Exists(vPastaEtiquetas & "\" & TxtArquivoZebra.Text & ".btw") Then
-                    File.Copy(openDlg.FileName, vPastaEtiquetas & "\" & TxtArquivoZebra.Text & ".btw")
+                If Not File.Exists(vPastaEtiquetas & "\" & TxtArquivoZebra.Text & xext) Then
+                    File.Copy(openDlg.FileName, vPastaEtiquetas & "\" & TxtArquivoZebra.Text & xext)
                     System.Threading.Thread.Sleep(500)
                 End If
             End If
-            ' Here the target name always gets ".btw", while the other paths use the extension
-            ' taken from LabelPadrao.
-            Dim objStartInfo As New System.Diagnostics.ProcessStartInfo(vProgramaLayout, vPastaEtiquetas & "\" & TxtArquivoZebra.Text & ".btw")
+            ' Here the target name gets the extension taken from LabelPadrao, as in the other
+            ' paths.
+            Dim objStartInfo As New System.Diagnostics.ProcessStartInfo(vProgramaLayout, vPastaEtiquetas & "\" & TxtArquivoZebra.Text & xext)
             objStartInfo.UseShellExecute = False
             objStartInfo.CreateNoWindow = True
             Dim objProcess As New System.Diagnostics.Process
@@ -422,6 +427,8 @@ Inizio:
             End If
         Catch ex As Exception
             MsgBox("Erro: " & ex.Message)
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     Private Sub CarregaTipo()
