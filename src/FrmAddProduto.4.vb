@@ -27,7 +27,9 @@ Partial Public Class FrmAddProduto
                 End If
                 ' The preview loads from the chosen path, not the copy. Image.FromFile keeps that
                 ' file locked until the image is disposed.
+                Dim vImagemAnterior As System.Drawing.Image = Me.C1Imagem.Image
                 Me.C1Imagem.Image = System.Drawing.Image.FromFile(vFileFoto)
+                If vImagemAnterior IsNot Nothing Then vImagemAnterior.Dispose()
                 Me.C1Imagem.Refresh()
             End If
 
@@ -43,7 +45,9 @@ Partial Public Class FrmAddProduto
         ' file stays in PastaImagens.
         vFoto = ""
         vFileFoto = ""
+        Dim vImagemAnterior As System.Drawing.Image = Me.C1Imagem.Image
         Me.C1Imagem.Image = Nothing
+        If vImagemAnterior IsNot Nothing Then vImagemAnterior.Dispose()
     End Sub
 
 
@@ -242,9 +246,15 @@ Partial Public Class FrmAddProduto
                 ' entry writes 0 as the id.
                 Sql = "update produtos set CodigoCaixa = '" & DoubleApice(Me.TxtCodCaixa.Text) & "',TEXTO_EXTRA_1 = '" & DoubleApice(TxtGtin.Text) & "',Processor_ZPL = '" & DoubleApice(Me.TxtProcessorZPL.Text) & "',FormatoBalanca = '" & DoubleApice(Me.TxtFormatoBalanca.Text) & "',PrefixoGS1 = '" & DoubleApice(Me.TxtPrefixoGS1.Text) & "',TaraCaixa = " & Str(Me.C1TaraCaixa.Value) & ",TaraEmbalagem = " & Str(Me.C1TaraEmbalagem.Value) & ",TaraStrech = " & Str(Me.C1TaraStrech.Value) & ",TaraCantoneira = " & Str(Me.C1TaraCantoneira.Value) & ",TaraPallet = " & Str(Me.C1TaraPallet.Value) & ",TaraRack = " & Str(Me.C1TaraRack.Value) & ",TaraOutras = " & Str(Me.C1TaraOutras.Value) & ",descricao2 = '" & DoubleApice(Me.TxtDescriz2.Text) & "',descricao3 = '" & DoubleApice(Me.TxtDescriz3.Text) & "',unidade = '" & DoubleApice(Me.TxtUnidade.Text) & "',idEtiquetas = " & CType(Me.CbEtiqueta.SelectedItem, CaricaCombo).Valor & ",QtPallet = " & Str(Me.C1QtPallet.Value) & ",QRCodeRast = '" & DoubleApice(Me.TxtQrCodeRast.Text) & "',CodigoERP = '" & DoubleApice(Me.TxtCodigoERP.Text) & "',QtEmbalagem = " & Str(Me.C1QtEmbalagem.Value) & ",LinhaProd = '" & DoubleApice(Me.TxtLinhaProd.Text) & "',PesoTolMin = " & Str(Me.C1TolMin.Value) & ", PesoTolMax = " & Str(Me.C1TolMax.Value) & ",Codigo = '" & DoubleApice(Me.TxtRefer.Text) & "',descricao = '" & DoubleApice(Me.TxtDescriz.Text) & "',IdEmbalagem = " & CType(Me.CbEmbalagem.SelectedItem, CaricaCombo).Valor & ",IdCategoria = " & CType(Me.CbCategoria.SelectedItem, CaricaCombo).Valor & ",Imagem = '" & DoubleApice(vFoto) & "',Barcode = '" & DoubleApice(Me.TxtBarcode1.Text) & "',QrCode = '" & DoubleApice(Me.TxtBarcode2.Text) & "',PesoLiquido = " & Str(C1Peso.Value) & ",Altura = " & Str(C1Altura.Value) & ",Largura = " & Str(Me.C1Largura.Value) & ",Comprimento  =" & Str(Me.C1Comprimento.Value) & ",ValorCusto = " & Str(Me.C1Custo.Value) & ",ValorVenda = " & Str(Me.C1Venda.Value) & ",SaldoEstoque = " & Str(Me.C1Saldo.Value) & ",Validade = " & Str(Me.C1Validade.Value) & ",TipoValidade = '" & DoubleApice(Me.CbValidade.Text) & "' where idProduto = " & Str(xIdProduto)
 
-                vConect.Execute(Sql, , -1)
-                vConect.Close()
-                vConect = Nothing
+                Try
+                    vConect.Execute(Sql, , -1)
+                Catch ex As System.Exception
+                    MsgBox("Erro: " & ex.Message)
+                    Exit Sub
+                Finally
+                    vConect.Close()
+                    vConect = Nothing
+                End Try
                 ' After saving, the form goes back to view mode: the panel is disabled and the
                 ' caption returns to "Adicionar".
                 xAdd = False
