@@ -98,6 +98,7 @@ Partial Public Class FrmAddProduto
             If xIdProduto > 0 Then
 
                 cn = ConectarDB
+                Try
 
                 ' Numeric fields are concatenated with Str, which always writes a period as the
                 ' decimal separator and a leading space for non-negative values, so the SQL does
@@ -263,12 +264,15 @@ Partial Public Class FrmAddProduto
                                 End If
                             End If
                         End If
+                        rsdados.Close()
                     Next
 
                 End If
 
+                Finally
                 cn.Close()
                 cn = Nothing
+                End Try
 
             End If
 
