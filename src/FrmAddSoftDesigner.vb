@@ -62,6 +62,7 @@ Public Class FrmAddSoftDesigner
         End If
 
         Dim Conn As ADODB.Connection = ModuloSupervisorio.ConectarDB
+        Try
 
         Dim Cmd As New ADODB.Command
         Cmd.ActiveConnection = Conn
@@ -74,8 +75,10 @@ Public Class FrmAddSoftDesigner
         Cmd.Parameters.Append(Cmd.CreateParameter("LAbelPadrao", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, 20, TxtLabelPadrao.Text))
         Cmd.Execute()
 
+        Finally
         Conn.Close()
         Conn = Nothing
+        End Try
 
         Me.Close()
 
