@@ -12,6 +12,7 @@ Public Class FrmBloqueio
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim cn As ADODB.Connection = ConectarDB()
+        Try
         Dim strsql As String
         Dim vIdMotivoBloqueio As Long = 0
         Dim x As Integer
@@ -37,16 +38,18 @@ Public Class FrmBloqueio
                 For x = 1 To C1F1.Rows.Count - 1
                     If C1F1.GetCellCheck(x, 0) = CheckEnum.Checked Then
                         vIdMotivoBloqueio = C1F1.Item(x, 1)
-                        strsql = "insert into bloqueios (DataHora,IdOrdemProd,Usuario,IdMotivoBloqueio,Notes,StatusBloqueio) values ('" + Format(Now, "yyyy-MM-dd HH:mm:ss") + "'," + Str(yIdOrdemProd) + ",?," + Str(vIdMotivoBloqueio) + ",?,1)"
+                        strsql = "insert into bloqueios (DataHora,IdOrdemProd,Usuario,IdMotivoBloqueio,Notes,StatusBloqueio) values ('" + Format(C1DataHora.Value, "yyyy-MM-dd HH:mm:ss") + "'," + Str(yIdOrdemProd) + ",?," + Str(vIdMotivoBloqueio) + ",?,1)"
                         ExecutarComando(cn, strsql, vUtente, TxtNotes.Text)
                     End If
                 Next
             End If
         End If
 
+        Finally
         cn.Close()
 
         cn = Nothing
+        End Try
         Me.Close()
     End Sub
 
