@@ -151,26 +151,26 @@ Public Class FrmClientes
         End If
 
         If CkClientes.Checked = True Then
-            wCliente = " and clientes.IsCliente = 1 "
+            wCliente = " or clientes.IsCliente = 1 "
         Else
             wCliente = ""
 
         End If
         If CkFornecedores.Checked = True Then
-            wForn = " and clientes.IsFornecedor = 1 "
+            wForn = " or clientes.IsFornecedor = 1 "
         Else
             wForn = ""
 
         End If
         If CkTransportadores.Checked = True Then
-            wTransp = " and clientes.IsTransportador = 1 "
+            wTransp = " or clientes.IsTransportador = 1 "
         Else
             wTransp = ""
 
         End If
-        ' Every filter is joined with AND, so ticking several type boxes lists only records
-        ' flagged as all of those types. "idclientes > 0" lets each filter start with " and".
-        Sql = "select clientes.codigoERP,clientes.idClientes,Clientes.RazaoSocial,Clientes.NomeFantasia from clientes where clientes.idclientes > 0 " & Filtro & wBusca & wCliente & wForn & wTransp & " order by clientes.razaoSocial"
+        ' The type filters are joined with OR in one group, so ticking several type boxes lists
+        ' records flagged as any of those types. "idclientes > 0" lets each filter start with " and".
+        Sql = "select clientes.codigoERP,clientes.idClientes,Clientes.RazaoSocial,Clientes.NomeFantasia from clientes where clientes.idclientes > 0 " & Filtro & wBusca & IIf(wCliente & wForn & wTransp = "", "", " and (0 = 1" & wCliente & wForn & wTransp & ") ") & " order by clientes.razaoSocial"
         Cmd.ActiveConnection = Cn
         Cmd.CommandText = Sql
         If wBusca <> "" Then

@@ -338,8 +338,6 @@ Public Class ReportVendasTests
         ComDialogo(Sub() eptBotao.PerformClick(),
                    Sub(d)
                        Dim c As FrmClientes = d
-                       c.CkFornecedores.Checked = False
-                       c.CkTransportadores.Checked = False
                        c.TxtDescriz.Text = eptCodigo
                        ClicaCelula(c.C1F1, 1, 3)
                        c.Button1.PerformClick()
