@@ -152,6 +152,7 @@ Public Class FrmDadosServer
                 ' again, so edited values must be retested before saving.
                 BtSalva.Enabled = True
             Catch ex As Exception
+                If banco IsNot Nothing AndAlso (banco.State And ObjectStateEnum.adStateOpen) <> 0 Then banco.Close()
                 MsgBox("Erro>>> " & ex.Message)
             End Try
         ElseIf vDataBaseTipo = "SQLServer" Then
@@ -202,6 +203,7 @@ Public Class FrmDadosServer
                 MsgBox("Teste OK", MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
                 BtSalva.Enabled = True
             Catch ex As Exception
+                If banco IsNot Nothing AndAlso (banco.State And ObjectStateEnum.adStateOpen) <> 0 Then banco.Close()
                 MsgBox("Erro>>> " & ex.Message)
             End Try
 
