@@ -14,6 +14,7 @@ Public Class FrmDesbloqueioM
         Dim Campo As Long = 0
 
         cnx2 = ConectarDB()
+        Try
 
         ' Row 0 is the header; column 1 holds each idBloqueio. An empty grid updates nothing.
         For lin As Integer = 1 To C1F1.Rows.Count - 1
@@ -34,8 +35,10 @@ Public Class FrmDesbloqueioM
             Cmd.Execute()
         Next
 
+        Finally
         cnx2.Close()
         cnx2 = Nothing
+        End Try
 
         Me.Close()
 
