@@ -13,8 +13,8 @@ Public Class FrmEtiquetasMov
     Dim xLoad As Boolean
     Private Sub FrmEtiquetasMov_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Binding a DataSource fires SelectedIndexChanged. While this is True,
-        ' CbOrigem_SelectedIndexChanged skips CarregaCampos, so no list is built for the first
-        ' origin during setup.
+        ' CbOrigem_SelectedIndexChanged skips CarregaCampos; the list for the first origin is
+        ' built once below.
         xLoad = True
         Call CarregaOrigem()
         Call CarregaTipo()
@@ -24,6 +24,7 @@ Public Class FrmEtiquetasMov
         lblSelProduto.Visible = False
 
         CbOrigemInterna.Text = vOrigemInternaC1F2
+        Call CarregaCampos(CType(CbOrigem.SelectedItem, CaricaCombo).Valor)
         ' Cleared only after all combos are bound. From here on, each CbOrigem selection rebuilds
         ' CbOrigemInterna, and CarregaEtiquetaMov relies on that.
         xLoad = False
@@ -225,10 +226,10 @@ Public Class FrmEtiquetasMov
 
     Private Sub CbOrigem_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CbOrigem.SelectedIndexChanged
 
-        If Not xLoad Then Call CarregaCampos(CType(CbOrigem.SelectedItem, CaricaCombo).Valor)
-        ' Changing origin drops any product filter. Index -1 fails the > 0 test in
+        ' Changing origin drops any product filter before the list is rebuilt. Index -1 fails the > 0 test in
         ' CbSelProduto_SelectedIndexChanged, so no extra reload happens.
         If CbSelProduto.SelectedIndex > 0 Then CbSelProduto.SelectedIndex = -1
+        If Not xLoad Then Call CarregaCampos(CType(CbOrigem.SelectedItem, CaricaCombo).Valor)
         ' The product filter is offered only for the "produtos" origin.
         If CType(CbOrigem.SelectedItem, CaricaCombo).Valor = "produtos" Then
             CbSelProduto.Visible = True
@@ -269,9 +270,9 @@ Public Class FrmEtiquetasMov
                     ' renaming is not a duplicate. Names only have to be unique within one
                     ' idEtiquetas. Str() puts a space before non-negative numbers, which SQL
                     ' ignores.
-                    StrSql = "select campo from etiquetasMov where idEtiquetas = " & Str(vIdEtiqueta) & " and campo = '" & DoubleApice(TxtCampo.Text) & "' and campo <> '" & DoubleApice(xCampoVec) & "'"
+                    StrSql = "select campo from etiquetasMov where idEtiquetas = " & Str(vIdEtiqueta) & " and campo = '" & DoubleApice(TxtCampo.Text.Replace("\", "\\")) & "' and campo <> '" & DoubleApice(xCampoVec.Replace("\", "\\")) & "'"
                 Else
-                    StrSql = "select campo from etiquetasMov where idEtiquetas = " & Str(vIdEtiqueta) & " and campo = '" & DoubleApice(TxtCampo.Text) & "'"
+                    StrSql = "select campo from etiquetasMov where idEtiquetas = " & Str(vIdEtiqueta) & " and campo = '" & DoubleApice(TxtCampo.Text.Replace("\", "\\")) & "'"
                 End If
                 Rs.Open(StrSql, CnAssoc, CursorTypeEnum.adOpenKeyset)
                 ' On a duplicate, the connection is closed here and the dialog stays open for
@@ -309,24 +310,24 @@ Public Class FrmEtiquetasMov
                         ' vSeparado has already been through DoubleApice and is concatenated
                         ' without a second pass. In Expressao each backslash is doubled before
                         ' quotes are handled, so a\b is sent as a\\b.
-                        StrSql = "update etiquetasMov set Campo = '" & DoubleApice(TxtCampo.Text) & "',Descrizione ='" & DoubleApice(TxtDescricao.Text) _
+                        StrSql = "update etiquetasMov set Campo = '" & DoubleApice(TxtCampo.Text.Replace("\", "\\")) & "',Descrizione ='" & DoubleApice(TxtDescricao.Text.Replace("\", "\\")) _
                             & "',CampoTipo = '" & DoubleApice(CType(CbTipoDados.SelectedItem, CaricaCombo).Valor.ToString) & "',Formato = '" & DoubleApice(TxtFormato.Text) _
                             & "',CampoZPL = '" & DoubleApice(TxtCampoZPL.Text) & "',Origem = '" & DoubleApice(CType(CbOrigem.SelectedItem, CaricaCombo).Valor.ToString) & "',CampoInterno = '" & vSeparado _
                             & "',Expressao = '" & DoubleApice(TxtExpressao.Text.Replace("\", "\\")) & "',idDadosAdd = '" & vSeparador & "' where idEtiquetasMov = " & Str(vIdEtiquetaMov)
                     Else
-                        StrSql = "update etiquetasMov set Campo = '" & DoubleApice(TxtCampo.Text) & "',Descrizione ='" & DoubleApice(TxtDescricao.Text) _
+                        StrSql = "update etiquetasMov set Campo = '" & DoubleApice(TxtCampo.Text.Replace("\", "\\")) & "',Descrizione ='" & DoubleApice(TxtDescricao.Text.Replace("\", "\\")) _
                             & "',CampoTipo = '" & DoubleApice(CType(CbTipoDados.SelectedItem, CaricaCombo).Valor.ToString) & "',Formato = '" & DoubleApice(TxtFormato.Text) _
                             & "',CampoZPL = '" & DoubleApice(TxtCampoZPL.Text) & "',Origem = '" & DoubleApice(CType(CbOrigem.SelectedItem, CaricaCombo).Valor.ToString) & "',CampoInterno = '" & vSeparado _
                             & "',Expressao = '" & DoubleApice(TxtExpressao.Text.Replace("\", "\\")) & "' where idEtiquetasMov = " & Str(vIdEtiquetaMov)
                     End If
                 Else
                     If DoubleApice(CType(CbOrigemInterna.SelectedItem, CaricaCombo).Valor.ToString).Contains("|") Then
-                        StrSql = "insert into etiquetasMov (idEtiquetas,Campo,Descrizione,CampoTipo,Formato,CampoZPL,Origem,CampoInterno,Expressao,idDadosAdd) values (" & Str(vIdEtiqueta) & ",'" & DoubleApice(TxtCampo.Text) & "','" _
-                        & DoubleApice(TxtDescricao.Text) & "','" & DoubleApice(CType(CbTipoDados.SelectedItem, CaricaCombo).Valor.ToString) & "','" & DoubleApice(TxtFormato.Text) & "','" & DoubleApice(TxtCampoZPL.Text) & "','" & DoubleApice(CType(CbOrigem.SelectedItem, CaricaCombo).Valor.ToString) & "','" _
+                        StrSql = "insert into etiquetasMov (idEtiquetas,Campo,Descrizione,CampoTipo,Formato,CampoZPL,Origem,CampoInterno,Expressao,idDadosAdd) values (" & Str(vIdEtiqueta) & ",'" & DoubleApice(TxtCampo.Text.Replace("\", "\\")) & "','" _
+                        & DoubleApice(TxtDescricao.Text.Replace("\", "\\")) & "','" & DoubleApice(CType(CbTipoDados.SelectedItem, CaricaCombo).Valor.ToString) & "','" & DoubleApice(TxtFormato.Text) & "','" & DoubleApice(TxtCampoZPL.Text) & "','" & DoubleApice(CType(CbOrigem.SelectedItem, CaricaCombo).Valor.ToString) & "','" _
                         & vSeparado & "','" & DoubleApice(TxtExpressao.Text.Replace("\", "\\")) & "','" & vSeparador & "')"
                     Else
-                        StrSql = "insert into etiquetasMov (idEtiquetas,Campo,Descrizione,CampoTipo,Formato,CampoZPL,Origem,CampoInterno,Expressao) values (" & Str(vIdEtiqueta) & ",'" & DoubleApice(TxtCampo.Text) & "','" _
-                        & DoubleApice(TxtDescricao.Text) & "','" & DoubleApice(CType(CbTipoDados.SelectedItem, CaricaCombo).Valor.ToString) & "','" & DoubleApice(TxtFormato.Text) & "','" & DoubleApice(TxtCampoZPL.Text) & "','" & DoubleApice(CType(CbOrigem.SelectedItem, CaricaCombo).Valor.ToString) & "','" _
+                        StrSql = "insert into etiquetasMov (idEtiquetas,Campo,Descrizione,CampoTipo,Formato,CampoZPL,Origem,CampoInterno,Expressao) values (" & Str(vIdEtiqueta) & ",'" & DoubleApice(TxtCampo.Text.Replace("\", "\\")) & "','" _
+                        & DoubleApice(TxtDescricao.Text.Replace("\", "\\")) & "','" & DoubleApice(CType(CbTipoDados.SelectedItem, CaricaCombo).Valor.ToString) & "','" & DoubleApice(TxtFormato.Text) & "','" & DoubleApice(TxtCampoZPL.Text) & "','" & DoubleApice(CType(CbOrigem.SelectedItem, CaricaCombo).Valor.ToString) & "','" _
                         & vSeparado & "','" & DoubleApice(TxtExpressao.Text.Replace("\", "\\")) & "')"
                     End If
                 End If
@@ -338,6 +339,8 @@ Public Class FrmEtiquetasMov
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
             Catch ex As Exception
+                If CnAssoc IsNot Nothing AndAlso CnAssoc.State <> ObjectStateEnum.adStateClosed Then CnAssoc.Close()
+                CnAssoc = Nothing
                 MsgBox(ex.StackTrace)
             End Try
         End If

@@ -239,6 +239,18 @@ Public Class CamposEtiquetaTests
         Assert.Equal("@peso@,@rg@", Valor("select group_concat(CampoZPL order by idEtiquetasMov) from etiquetasmov where idEtiquetas = " & idB))
         Assert.Equal(3, f.C1F2.Rows.Count)
         Assert.Equal("RG", f.C1F2(2, 2))
+
+        ComDialogo(Sub() ClicaCelula(f.C1F2, 0, 0),
+                   Sub(d)
+                       Dim m As FrmEtiquetasMov = d
+                       m.TxtCampo.Text = "Fixo"
+                       m.TxtCampoZPL.Text = "@fixo@"
+                       m.BeginInvoke(Sub()
+                                         m.Button3.PerformClick()
+                                         If m.Visible Then m.Close()
+                                     End Sub)
+                   End Sub)
+        Assert.Equal("sistema", Valor("select Origem from etiquetasmov where idEtiquetas = " & idB & " and Campo = 'Fixo'"))
         f.Close()
     End Sub
 End Class
