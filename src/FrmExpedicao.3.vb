@@ -81,7 +81,7 @@ Partial Public Class FrmExpedicao
 
             TxtNumeroRom.Text = IIf(IsDBNull(TmpRs.Fields("NumeroRomaneio").Value), "", TmpRs.Fields("NumeroRomaneio").Value)
 
-            DtData.Value = IIf(IsDBNull(TmpRs.Fields("DataHora").Value), Nothing, TmpRs.Fields("DataHora").Value)
+            DtData.Value = IIf(IsDBNull(TmpRs.Fields("DataHora").Value), Now, TmpRs.Fields("DataHora").Value)
 
             xvaIdLocale = IIf(IsDBNull(TmpRs.Fields("idLocale").Value), 0, TmpRs.Fields("idLocale").Value)
 
