@@ -34,6 +34,9 @@ Partial Public Class FrmExpedicao
 
         'Validar Codigo 
         If eptEtiqueta.Length <> OPT_BYTE Then
+            cn.Close()
+            cn = Nothing
+
             LblStatusEtiqueta.Text = "Codigo invalido"
             ' RunWorkerAsync throws InvalidOperationException if the worker is still busy, hence
             ' the IsBusy guard on every start.
