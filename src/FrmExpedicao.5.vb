@@ -344,6 +344,8 @@ Partial Public Class FrmExpedicao
 
         Catch ex As Exception
             cnn.RollbackTrans()
+            cnn.Close()
+            cnn = Nothing
             MsgBox(ex.Message, vbCritical + vbOKOnly)
             Exit Sub
         End Try
@@ -352,6 +354,7 @@ Partial Public Class FrmExpedicao
         cnn = Nothing
         MsgBox("Excluido", vbInformation + vbOKOnly)
         Limpar()
+        xIdExpedicao = 0
 
     End Sub
 
