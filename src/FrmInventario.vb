@@ -193,6 +193,7 @@ Public Class FrmInventario
             cn.CommitTrans()
         Catch ex As Exception
             cn.RollbackTrans()
+            cn.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical)
             ' On failure the grid is not reloaded, so it still shows the state before the attempt.
             Exit Sub
@@ -229,6 +230,7 @@ Public Class FrmInventario
             cn.CommitTrans()
         Catch ex As Exception
             cn.RollbackTrans()
+            cn.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical)
             Exit Sub
         End Try
