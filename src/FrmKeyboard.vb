@@ -10,6 +10,7 @@ Public Class FrmKeyboard
         If ckLock.Checked = True Then
             CarregaUpper()
         Else
+            xShift = False
             carregaLower()
         End If
     End Sub
@@ -250,9 +251,15 @@ Public Class FrmKeyboard
 
             End If
 
-            ' The dead key is consumed even when nothing combined. Shift is not cleared on this
-            ' path.
+            ' The dead key is consumed even when nothing combined. Shift lasts for one character
+            ' on this path too, unless lock is on.
             xAcento = ""
+            If ckLock.Checked = False Then
+                If xShift = True Then
+                    carregaLower()
+                    xShift = False
+                End If
+            End If
 
         Else
             C1Text.SelectedText = sender.text
