@@ -233,7 +233,7 @@ Public Class FrmLayout
             Ch = RecvData3(I)
             ' Zero bytes are dropped before the state machine sees them. This also drops the
             ' unused tail of the receive buffer.
-            If (Ch = 0) Then Continue For
+            If (Ch = 0) AndAlso (Cntr < MOD_DONT OrElse Cntr > MOD_WILL) Then Continue For
 
             ' Cntr holds the parser state from the MOD_* constants. State remembers which option a
             ' subnegotiation was about until IAC SE arrives.
@@ -651,6 +651,8 @@ Public Class FrmLayout
             End If
             rs.Close()
             rs = Nothing
+            c2.Close()
+            c2 = Nothing
 
             ' UseShellExecute is False, so vProgramaLayout must name an executable. The layout
             ' file is passed as its argument.
@@ -803,7 +805,7 @@ Public Class FrmLayout
                 vidEtqMov = C1F2(C1F2.Row, 1)
 
                 ' Kept in a public field of this form next to the ids passed to FrmEtiquetasMov.
-                vidDadosAdd = C1F2(C1F2.Row, "idDadosAdd")
+                vidDadosAdd = IIf(C1F2(C1F2.Row, "idDadosAdd") & "" = "", 0, C1F2(C1F2.Row, "idDadosAdd"))
 
                 Dim FrmEtiqMov = New FrmEtiquetasMov
 
@@ -929,7 +931,11 @@ Public Class FrmLayout
             ' Encoding.Default is the ANSI code page, so characters outside it are replaced during
             ' encoding.
             vScriptZpl = System.Text.Encoding.Default.GetBytes(eptZPL)
-            serverStream3.Write(vScriptZpl, 0, vScriptZpl.Length)
+            Try
+                serverStream3.Write(vScriptZpl, 0, vScriptZpl.Length)
+            Catch ex As Exception
+                vRetorno.xErro = ex.Message
+            End Try
         Else
             vRetorno.xErro = "Desconectado"
             vRetorno.xOk = False
