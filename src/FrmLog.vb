@@ -67,6 +67,9 @@ Public Class FrmLog
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.C1F3.EndUpdate()
+            Me.Cursor = Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             If IsNothing(ConLoc) = False Then
                 ConLoc.Close()
                 ConLoc = Nothing
