@@ -67,7 +67,10 @@ Public Class FrmMateriaPrima
         Dim xsql As String
         Dim xsql1 As String
         Dim xsql2 As String
+        Dim MyConn As ADODB.Connection = Nothing
+        Dim MyR As Recordset = Nothing
         C1F1.BeginUpdate()
+        Try
         C1F1.Clear(ClearFlags.UserData)
         ' Keeps only the header row, dropping the previous results.
         C1F1.Rows.Count = 1
@@ -75,8 +78,7 @@ Public Class FrmMateriaPrima
         C1F1.SetCellImage(0, 0, My.Resources.add2)
         C1F1.Rows(0).Height = 55
 
-        Dim MyConn As ADODB.Connection = ConectarDB()
-        Dim MyR As Recordset
+        MyConn = ConectarDB()
         MyR = New Recordset
 
 
@@ -123,7 +125,11 @@ Public Class FrmMateriaPrima
         MyR = Nothing
         MyConn.Close()
         MyConn = Nothing
-        C1F1.EndUpdate()
+        Finally
+            If MyR IsNot Nothing AndAlso MyR.State <> ObjectStateEnum.adStateClosed Then MyR.Close()
+            If MyConn IsNot Nothing AndAlso MyConn.State <> ObjectStateEnum.adStateClosed Then MyConn.Close()
+            C1F1.EndUpdate()
+        End Try
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs)
         Carrega()
