@@ -73,6 +73,8 @@ Public Class FrmMovimeCopia
             " select " & vIdLabelTo.ToString & " as IdEtiquetas,Campo,Descrizione,CampoTipo,Tamanho,Formato,Editavel,Fixo,Serial," & _
             "ControleChar,EventoImpressao,ValorFixo,Formula,ValorMin,ValorMax,Origem,CampoInterno,CampoZPL,Expressao from EtiquetasMov where idEtiquetas = " & CType(CbEtiqueta.SelectedItem, CaricaCombo).Valor
         Conn.Execute(vSql)
+        Conn.Close()
+        Conn = Nothing
         Me.Close()
     End Sub
 
