@@ -84,6 +84,7 @@ Partial Public Class FrmOrdemProd
                 Else
                     If xIdOrdemProd > 0 Then
                         myCn = ConectarDB()
+                        Try
                         ' Each "?" is a positional parameter. The values passed on the next line
                         ' must keep the same order: Processor_ZPL, liderProd, descricao, NumeroOP,
                         ' Lote. Str writes numbers with "." as the decimal separator whatever the
@@ -181,14 +182,17 @@ Partial Public Class FrmOrdemProd
                                         End If
                                     End If
                                 End If
+                                myRs.Close()
                             Next
                         End If
 
-                        ' The connection opened above is closed only after the header and all
-                        ' extra fields are written. These statements do not run inside a
+                        Finally
+                        ' The connection opened above is closed after the header and all
+                        ' extra fields are written, or when a write fails. These statements do not run inside a
                         ' transaction, so a failure partway leaves the earlier writes in place.
                         myCn.Close()
                         myCn = Nothing
+                        End Try
                     End If
 
                     ' The form returns to view mode once validation has passed, whether or not the
