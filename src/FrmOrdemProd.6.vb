@@ -147,9 +147,11 @@ Partial Public Class FrmOrdemProd
                 Dim vTipo As String = IIf(IsDBNull(rs("TipoCampo").Value), "", rs("TipoCampo").Value)
                 Dim vFormato As String = IIf(IsDBNull(rs("Formato").Value), "", rs("Formato").Value)
                 C1F3(C1F3.Rows.Count - 1, 4) = vTipo
-                ' Styles are named after the type, so fields of the same type share one style.
+                ' Styles are named after the type and format, so fields of the same type and
+                ' format share one style.
                 ' LongText and any unknown type are handled as left-aligned strings.
-                Dim s As CellStyle = C1F3.Styles.Add(vTipo)
+                Dim vNomeStyle As String = vTipo & "|" & vFormato
+                Dim s As CellStyle = C1F3.Styles.Add(vNomeStyle)
                 If vTipo = "String" Then
                     s.DataType = System.Type.GetType("System.String")
                     s.TextAlign = TextAlignEnum.LeftCenter
@@ -172,7 +174,7 @@ Partial Public Class FrmOrdemProd
                 If vFormato <> "" Then
                     s.Format = vFormato
                 End If
-                C1F3.SetCellStyle(C1F3.Rows.Count - 1, 3, C1F3.Styles(vTipo))
+                C1F3.SetCellStyle(C1F3.Rows.Count - 1, 3, C1F3.Styles(vNomeStyle))
                 C1F3.SetCellImage(C1F3.Rows.Count - 1, 0, My.Resources.delete2)
                 rs.MoveNext()
             Loop
