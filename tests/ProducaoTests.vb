@@ -88,7 +88,7 @@ Public Class FinalizarOPTests
     Public Sub FinalizarPoeStatus3ERegistraNoLog()
         Prepara()
         Dim id As Long = NovaOP(1)
-        Dim vSql As String = "select count(*) from logsoftware where Descricao = 'Finalizou ordem de producao: ' and usuario = 'admin'"
+        Dim vSql As String = "select count(*) from logsoftware where Descricao = 'Finalizou ordem de producao: " & id & "' and usuario = 'admin'"
         Dim vAntes As Integer = CInt(Valor(vSql))
         Dim f As New FrmOrdemProd
         f.Show()
