@@ -113,9 +113,12 @@ Public Class FrmOrdensProd
                 LblImg.Visible = False
             End If
             If Idd > 0 Then
-                SSQL = "select OrdemProd.idOrdemProd, OrdemProd.DataOP,OrdemProd.IdProduto,OrdemProd.descricao,OrdemProd.Lote,OrdemProd.NumeroOP,Produtos.Codigo,Produtos.Descricao3,Produtos.Descricao as DescProd from OrdemProd left join Produtos on OrdemProd.idProduto = Produtos.idProduto where idOrdemProd = " & Str(Idd)
+                SSQL = "select OrdemProd.idOrdemProd, OrdemProd.DataOP,OrdemProd.IdProduto,OrdemProd.descricao,OrdemProd.Lote,OrdemProd.NumeroOP,Produtos.Codigo,Produtos.Descricao3,Produtos.Descricao as DescProd,LinhaProd.Linha from (OrdemProd left join Produtos on OrdemProd.idProduto = Produtos.idProduto) left join LinhaProd on OrdemProd.idLinhaprod = LinhaProd.IdLinhaprod where OrdemProd.idOrdemProd = " & Str(Idd)
             Else
                 MsgBox("RG nao encontrado ou nao associado", MsgBoxStyle.Critical)
+                Cn.Close()
+                Cn = Nothing
+                C1F1.EndUpdate()
                 TxtRG.SelectAll()
                 TxtRG.Focus()
                 Exit Sub
@@ -173,7 +176,7 @@ Public Class FrmOrdensProd
         Dim CN As ADODB.Connection
         Dim SSQL As String
         CN = ConectarDB()
-        SSQL = "update Produtos set ProdutoSel = " & IIf(eptEstado, "1", "0") & " where idProduto = " & Str(eptId)
+        SSQL = "update Produtos set ProdutoSel = " & IIf(eptEstado, "1", "0") & " where idProduto in (select idProduto from OrdemProd where idOrdemProd = " & Str(eptId) & ")"
         CN.Execute(SSQL)
         CN.Close()
         CN = Nothing

@@ -61,6 +61,12 @@ Public Class OrdemProdTests
         Dim id As Long = NovaOP(3)
         Executa("insert into producao (DataHora, Etiqueta, IdOrdemProd) values (now(), 'OPX" & id & "', " & id & ")")
         Executa("insert into bloqueios (DataHora, IdOrdemProd, StatusBloqueio) values (now(), " & id & ", 1)")
+        Dim o As New FrmOrdensProd
+        o.Show()
+        o.TxtRG.Text = "OPX" & id
+        o.Button2.PerformClick()
+        Assert.Equal(id.ToString, o.C1F1(1, 2).ToString)
+        o.Close()
         Dim f As New FrmOrdemProd
         f.Show()
         CarregaOP(f, id)
