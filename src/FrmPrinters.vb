@@ -302,6 +302,8 @@ Public Class FrmPrinters
         xSql = "delete from printers where idPrinter = " + Str(xIdPrinter)
 
         MyConn.Execute(xSql)
+        MyConn.Close()
+        MyConn = Nothing
 
         ' The rebind runs with xLoad false, so the change event reloads the details and xIdPrinter
         ' for the new first item.
