@@ -177,6 +177,7 @@ Partial Public Class FrmRastreabilidade
             " where producao.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and producao.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'" & Filtro4 & Filtro5 & Filtro6 & Filtro7 & Filtro8 & Filtro91 & Filtro81 & FiltroOP & FiltroOP2 & " order by producao.idProducao"
         End If
         Me.Cursor = Cursors.WaitCursor
+        Try
         RegSql = New ADODB.Recordset
         RegSql.Open(SSql, MConneD, 1)
         If RegSql.RecordCount > 0 Then
@@ -189,7 +190,7 @@ Partial Public Class FrmRastreabilidade
                 C1F1(C1F1.Rows.Count - 1, 4) = IIf(IsDBNull(RegSql.Fields("CodigoProduto").Value), "", RegSql.Fields("CodigoProduto").Value) & " - " & _
                                                                IIf(IsDBNull(RegSql.Fields("DescricaoProduto").Value), "", RegSql.Fields("DescricaoProduto").Value)
                 C1F1(C1F1.Rows.Count - 1, 5) = IIf(IsDBNull(RegSql.Fields("PesoBalanca").Value), 0, RegSql.Fields("PesoBalanca").Value)
-                If IIf(IsDBNull(RegSql.Fields("Conferido").Value), "", RegSql.Fields("Conferido").Value) = 1 Then
+                If IIf(IsDBNull(RegSql.Fields("Conferido").Value), 0, RegSql.Fields("Conferido").Value) = 1 Then
                     C1F1.SetCellCheck(C1F1.Rows.Count - 1, 6, C1.Win.C1FlexGrid.CheckEnum.Checked)
                 Else
                     C1F1.SetCellCheck(C1F1.Rows.Count - 1, 6, C1.Win.C1FlexGrid.CheckEnum.Unchecked)
@@ -251,7 +252,7 @@ Partial Public Class FrmRastreabilidade
                 C1F1(C1F1.Rows.Count - 1, 4) = IIf(IsDBNull(RegSql.Fields("CodigoProduto").Value), "", RegSql.Fields("CodigoProduto").Value) & " - " & _
                                                                IIf(IsDBNull(RegSql.Fields("DescricaoProduto").Value), "", RegSql.Fields("DescricaoProduto").Value)
                 C1F1(C1F1.Rows.Count - 1, 5) = IIf(IsDBNull(RegSql.Fields("PesoBalanca").Value), 0, RegSql.Fields("PesoBalanca").Value)
-                If IIf(IsDBNull(RegSql.Fields("Conferido").Value), "", RegSql.Fields("Conferido").Value) = 1 Then
+                If IIf(IsDBNull(RegSql.Fields("Conferido").Value), 0, RegSql.Fields("Conferido").Value) = 1 Then
                     C1F1.SetCellCheck(C1F1.Rows.Count - 1, 6, C1.Win.C1FlexGrid.CheckEnum.Checked)
                 Else
                     C1F1.SetCellCheck(C1F1.Rows.Count - 1, 6, C1.Win.C1FlexGrid.CheckEnum.Unchecked)
@@ -287,8 +288,12 @@ Partial Public Class FrmRastreabilidade
         ' that ConectarDB returned.
         MConneD.Close()
         MConneD = Nothing
-        C1F1.EndUpdate()
-        Me.Cursor = Cursors.Default
+        Finally
+            If RegSql IsNot Nothing AndAlso RegSql.State <> 0 Then RegSql.Close()
+            If MConneD IsNot Nothing AndAlso MConneD.State <> 0 Then MConneD.Close()
+            C1F1.EndUpdate()
+            Me.Cursor = Cursors.Default
+        End Try
         ' N0 and N2 follow the current culture; for example, 1234 rows and 5678.5 kg show as
         ' "1,234" and "5,678.50" under en-US.
         LblTotale.Text = "Total: " & Format(cT, "N0") & " (Peso Total: " & Format(cPeso, "N2") & " Kg)"
