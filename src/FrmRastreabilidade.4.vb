@@ -40,6 +40,7 @@ Partial Public Class FrmRastreabilidade
         Dim SomaPesoBruto As Double
         Dim rst1 As Recordset
         Dim IdPallet As Long
+        Dim Conn As Connection = Nothing
 
         Contador = 0
         SomaPesoBruto = 0
@@ -48,6 +49,7 @@ Partial Public Class FrmRastreabilidade
         ' This is paired with EndUpdate near the end, so the grid repaints once after all rows are
         ' added.
         C1F1.BeginUpdate()
+        Try
         C1F1.Clear(ClearFlags.UserData)
 
 
@@ -59,7 +61,7 @@ Partial Public Class FrmRastreabilidade
 
         ' This single connection serves the pallet lookup, both main queries and every per-row
         ' shipment lookup, and it is closed after the archive pass.
-        Dim Conn As Connection = ConectarDB()
+        Conn = ConectarDB()
 
         If TxtRG.Text.Trim = "" Then
             WhereData = ""
@@ -235,7 +237,7 @@ Partial Public Class FrmRastreabilidade
                 C1F1.Item(C1F1.Rows.Count - 1, 4) = IIf(IsDBNull(rst.Fields("CodigoProduto").Value), "", rst.Fields("CodigoProduto").Value) & " - " & IIf(IsDBNull(rst.Fields("DescricaoProduto").Value), "", rst.Fields("DescricaoProduto").Value)
 
                 C1F1.Item(C1F1.Rows.Count - 1, 5) = IIf(IsDBNull(rst.Fields("PesoBalanca").Value), 0, rst.Fields("PesoBalanca").Value)
-                If IIf(IsDBNull(rst.Fields("Conferido").Value), "", rst.Fields("Conferido").Value) = 1 Then
+                If IIf(IsDBNull(rst.Fields("Conferido").Value), 0, rst.Fields("Conferido").Value) = 1 Then
                     C1F1.SetCellCheck(C1F1.Rows.Count - 1, 6, CheckEnum.Checked)
                 Else
                     C1F1.SetCellCheck(C1F1.Rows.Count - 1, 6, CheckEnum.Unchecked)
@@ -323,7 +325,7 @@ Partial Public Class FrmRastreabilidade
                 C1F1.Item(C1F1.Rows.Count - 1, 4) = IIf(IsDBNull(rst.Fields("CodigoProduto").Value), "", rst.Fields("CodigoProduto").Value) & " - " & IIf(IsDBNull(rst.Fields("DescricaoProduto").Value), "", rst.Fields("DescricaoProduto").Value)
 
                 C1F1.Item(C1F1.Rows.Count - 1, 5) = IIf(IsDBNull(rst.Fields("PesoBalanca").Value), 0, rst.Fields("PesoBalanca").Value)
-                If IIf(IsDBNull(rst.Fields("Conferido").Value), "", rst.Fields("Conferido").Value) = 1 Then
+                If IIf(IsDBNull(rst.Fields("Conferido").Value), 0, rst.Fields("Conferido").Value) = 1 Then
                     C1F1.SetCellCheck(C1F1.Rows.Count - 1, 6, CheckEnum.Checked)
                 Else
                     C1F1.SetCellCheck(C1F1.Rows.Count - 1, 6, CheckEnum.Unchecked)
@@ -361,12 +363,16 @@ Partial Public Class FrmRastreabilidade
         rst.Close()
         rst = Nothing
 
-        Conn.Close()
-        Conn = Nothing
+        Finally
+            If Conn IsNot Nothing Then
+                If Conn.State <> ObjectStateEnum.adStateClosed Then Conn.Close()
+                Conn = Nothing
+            End If
 
-        C1F1.EndUpdate()
+            C1F1.EndUpdate()
 
-        Me.Cursor = Cursors.Default
+            Me.Cursor = Cursors.Default
+        End Try
 
         ' Example with en-US formatting: 1234 items totalling 5678.5 kg show as "Total: 1,234
         ' (Peso Total: 5,678.50 Kg)". The separators follow the current culture.
