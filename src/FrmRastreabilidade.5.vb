@@ -320,7 +320,7 @@ Partial Public Class FrmRastreabilidade
                             " group by Date(Producao.DataHora),OrdemProd.Lote, produtos.Codigo,produtos.Descricao  " &
                             " order by producao.idProducao"
                 ElseIf vDataBaseTipo = "SQLServer" Then
-                    xSQL = "select distinct OrdemProd.Lote,produtos.Codigo as CodigoProduto,produtos.Descricao as DescricaoProduto,sum(producao.Quant) as Tot," &
+                    xSQL = "select distinct Producao.DataHora,OrdemProd.Lote,produtos.Codigo as CodigoProduto,produtos.Descricao as DescricaoProduto,sum(producao.Quant) as Tot," &
                             "sum(producao.PesoBalanca) as PesoTot  from (((producao " &
                             "left join clientes on producao.idClientes = clientes.idClientes) " &
                             "left join Locales on producao.idLocale = locales.idLocale) " &
@@ -328,9 +328,9 @@ Partial Public Class FrmRastreabilidade
                             " left join OrdemProd on producao.idOrdemProd = OrdemProd.idOrdemProd " &
                             " where producao.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and producao.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'" &
                             xSQLData & xSQLCliente & xSQLArq & xSQLConferido & xSQLvendido & xSQLLocale & xSQLNaoConferidos & xSQLordemProd & xsqlLote &
-                            " group by OrdemProd.Lote, produtos.Codigo,produtos.Descricao"
+                            " group by Producao.DataHora, OrdemProd.Lote, produtos.Codigo,produtos.Descricao"
                 Else
-                    xSQL = "select distinctrow OrdemProd.Lote,produtos.Codigo as CodigoProduto,produtos.Descricao as DescricaoProduto,sum(producao.Quant) as Tot," &
+                    xSQL = "select distinctrow Date(Producao.DataHora) as DataHora,OrdemProd.Lote,produtos.Codigo as CodigoProduto,produtos.Descricao as DescricaoProduto,sum(producao.Quant) as Tot," &
                             "sum(producao.PesoBalanca) as PesoTot  from (((producao " &
                             "left join clientes on producao.idClientes = clientes.idClientes) " &
                             "left join Locales on producao.idLocale = locales.idLocale) " &
@@ -338,7 +338,7 @@ Partial Public Class FrmRastreabilidade
                             " left join OrdemProd on producao.idOrdemProd = OrdemProd.idOrdemProd " &
                             " where producao.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and producao.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'" &
                             xSQLData & xSQLCliente & xSQLArq & xSQLConferido & xSQLvendido & xSQLLocale & xSQLNaoConferidos & xSQLordemProd & xsqlLote &
-                            " group by OrdemProd.Lote, produtos.Codigo,produtos.Descricao  " &
+                            " group by Date(Producao.DataHora),OrdemProd.Lote, produtos.Codigo,produtos.Descricao  " &
                             " order by producao.idProducao"
                 End If
             End If
@@ -771,7 +771,7 @@ Partial Public Class FrmRastreabilidade
                             " group by  Date(ProducaoArc.DataHora),OrdemProd.Lote,produtos.Codigo,produtos.Descricao  " &
                             " order by producaoArc.idProducao"
                 ElseIf vDataBaseTipo = "SQLServer" Then
-                    xSQL = "select distinct OrdemProd.Lote,produtos.Codigo as CodigoProduto,produtos.Descricao as DescricaoProduto,sum(producaoArc.Quant) as Tot," &
+                    xSQL = "select distinct ProducaoArc.DataHora,OrdemProd.Lote,produtos.Codigo as CodigoProduto,produtos.Descricao as DescricaoProduto,sum(producaoArc.Quant) as Tot," &
                             "sum(producaoArc.PesoBalanca) as PesoTot from (((producaoArc " &
                             "left join clientes on producaoArc.idClientes = clientes.idClientes) " &
                             "left join Locales on producaoArc.idLocale = locales.idLocale) " &
@@ -779,9 +779,9 @@ Partial Public Class FrmRastreabilidade
                             " left join OrdemProd on producaoArc.idOrdemProd = OrdemProd.idOrdemProd " &
                             " where producaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and producaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'" &
                             xSQLDataArc & xSQLClienteArc & xSQLArqArc & xSQLConferidoArc & xSQLvendidoArc & xSQLLocaleArc & xSQLNaoConferidosArc & xSQLordemProdArc & xsqlLoteArc &
-                            " group by  OrdemProd.Lote,produtos.Codigo,produtos.Descricao "
+                            " group by  ProducaoArc.DataHora,OrdemProd.Lote,produtos.Codigo,produtos.Descricao "
                 Else
-                    xSQL = "select distinctrow OrdemProd.Lote,produtos.Codigo as CodigoProduto,produtos.Descricao as DescricaoProduto,sum(producaoArc.Quant) as Tot," &
+                    xSQL = "select distinctrow Date(ProducaoArc.DataHora) as DataHora,OrdemProd.Lote,produtos.Codigo as CodigoProduto,produtos.Descricao as DescricaoProduto,sum(producaoArc.Quant) as Tot," &
                             "sum(producaoArc.PesoBalanca) as PesoTot from (((producaoArc " &
                             "left join clientes on producaoArc.idClientes = clientes.idClientes) " &
                             "left join Locales on producaoArc.idLocale = locales.idLocale) " &
@@ -789,7 +789,7 @@ Partial Public Class FrmRastreabilidade
                             " left join OrdemProd on producaoArc.idOrdemProd = OrdemProd.idOrdemProd " &
                             " where producaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and producaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'" &
                             xSQLDataArc & xSQLClienteArc & xSQLArqArc & xSQLConferidoArc & xSQLvendidoArc & xSQLLocaleArc & xSQLNaoConferidosArc & xSQLordemProdArc & xsqlLoteArc &
-                            " group by  OrdemProd.Lote,produtos.Codigo,produtos.Descricao  " &
+                            " group by  Date(ProducaoArc.DataHora),OrdemProd.Lote,produtos.Codigo,produtos.Descricao  " &
                             " order by producaoArc.idProducao"
                 End If
             End If
