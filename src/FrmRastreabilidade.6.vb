@@ -35,6 +35,8 @@ Partial Public Class FrmRastreabilidade
         Dim ConnPDSimples As ADODB.Connection
         ConnPDSimples = ModuloSupervisorio.ConectarDB
 
+        Try
+
         Dim mQcodigo As String
         Dim mQrg As String
         Dim mQproduto As String
@@ -1220,7 +1222,7 @@ Partial Public Class FrmRastreabilidade
         RsReq = Nothing
 
         ' The connection from ConectarDB serves the pallet lookups and both passes, and is closed
-        ' only here, after the last recordset.
+        ' here after the last recordset, or in the Catch below when a step fails.
         ConnPDSimples.Close()
         ConnPDSimples = Nothing
 
@@ -1229,6 +1231,16 @@ Partial Public Class FrmRastreabilidade
         C1F2.EndUpdate()
 
         Me.Cursor = Cursors.Default
+
+        Catch
+            If RsReq IsNot Nothing AndAlso RsReq.State <> ADODB.ObjectStateEnum.adStateClosed Then RsReq.Close()
+            RsReq = Nothing
+            If ConnPDSimples IsNot Nothing AndAlso ConnPDSimples.State <> ADODB.ObjectStateEnum.adStateClosed Then ConnPDSimples.Close()
+            ConnPDSimples = Nothing
+            C1F2.EndUpdate()
+            Me.Cursor = Cursors.Default
+            Throw
+        End Try
 
         ' The N0 and N2 formats follow the current culture. Under en-US, TotQuant 12345 and
         ' PesoTot 6789.5 show as "Total: 12,345 (Peso Total: 6,789.50 Kg)". A culture with a comma
