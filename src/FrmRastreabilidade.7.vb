@@ -287,7 +287,7 @@ Partial Public Class FrmRastreabilidade
             xLoteTit = "Lote: " & TxtOP.Text & vbCrLf
         End If
         Dim xLocaleTit As String
-        If CbLocale.SelectedIndex = 0 Then
+        If CbLocale.SelectedIndex <= 0 Then
             xLocaleTit = ""
         Else
             xLocaleTit = "Local de Armazenagem: " & CbLocale.Text & vbCrLf
@@ -384,7 +384,7 @@ Partial Public Class FrmRastreabilidade
             ' current cell.
             If C1F2.MouseCol > 1 Then
                 If C1F2.MouseRow > 0 Then
-                    Clipboard.SetText(C1F2.Item(C1F2.Row, C1F2.Col))
+                    If Not String.IsNullOrEmpty(Convert.ToString(C1F2.Item(C1F2.Row, C1F2.Col))) Then Clipboard.SetText(Convert.ToString(C1F2.Item(C1F2.Row, C1F2.Col)))
                 End If
             End If
         End If
@@ -394,7 +394,7 @@ Partial Public Class FrmRastreabilidade
         If C1F1.Rows.Count > 0 Then
             If C1F1.MouseCol > 1 Then
                 If C1F1.MouseRow > 0 Then
-                    Clipboard.SetText(C1F1.Item(C1F1.Row, C1F1.Col))
+                    If Not String.IsNullOrEmpty(Convert.ToString(C1F1.Item(C1F1.Row, C1F1.Col))) Then Clipboard.SetText(Convert.ToString(C1F1.Item(C1F1.Row, C1F1.Col)))
                 End If
             End If
         End If
