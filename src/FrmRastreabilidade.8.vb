@@ -23,6 +23,7 @@ Partial Public Class FrmRastreabilidade
         Dim xFiltroRG2, XFiltroPr2, xFiltroCliente2, xFiltroCon2, xFiltroVen2, xFiltroLoc2, xFiltroNaoCon2, xFiltroOp2, xFiltroLote2 As String
 
         Dim cn As ADODB.Connection = ConectarDB()
+        Try
 
         If TxtRG.Text.Trim = "" Then
             xFiltroRG = ""
@@ -279,11 +280,13 @@ where Producao.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' 
         ' Column index 2 is tied to the column order of the select, so reordering the select
         ' changes the sort key.
         C1F1.Sort(SortFlags.Ascending, 2)
+        Finally
         C1F1.EndUpdate()
 
         cn.Close()
         cn = Nothing
         Me.Cursor = Cursors.Default
+        End Try
         LblTotale.Text = "Total: " & Format(xTotProd, "N0") & " (Peso Total: " & Format(xPesoTot, "N2") & " Kg)"
     End Sub
 
@@ -298,7 +301,7 @@ where Producao.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' 
         Else
             xLoteFiltro = "Lote: " & TxtOP.Text & vbCrLf
         End If
-        If CbLocale.SelectedIndex = 0 Then
+        If CbLocale.SelectedIndex <= 0 Then
             XLocaleFiltro = ""
         Else
             XLocaleFiltro = "Local de Armazenagem: " & CbLocale.Text & vbCrLf
