@@ -312,6 +312,8 @@ Public Class FrmRastreabilidadeRG
 
         RsLight.Close()
         RsLight = Nothing
+        DbLight.Close()
+        DbLight = Nothing
         C1F1.EndUpdate()
         Me.Cursor = Cursors.Default
     End Sub
@@ -604,8 +606,8 @@ inner join ordemprod on bloqueios.idordemprod = ordemprod.idordemprod
                     Rs2 = New ADODB.Recordset
                     Rs2.Open(StrSql, Db, 1, -1)
                     If Rs2.RecordCount > 0 Then
+                        Dim Descrizione As String = ""
                         Do While Not Rs2.EOF
-                            Dim Descrizione As String = ""
                             Dim StaBloq As Integer = IIf(IsDBNull(Rs2.Fields("StatusBloqueio").Value), 0, Rs2.Fields("StatusBloqueio").Value)
                             Dim DtBlo As String = Format(IIf(IsDBNull(Rs2.Fields("DataHoraBloqueio").Value), Nothing, Rs2.Fields("DataHoraBloqueio").Value), "G")
                             Dim NomeUtenteBlo As String = IIf(IsDBNull(Rs2.Fields("Usuario").Value), "", Rs2.Fields("Usuario").Value)
