@@ -540,7 +540,7 @@ Public Class FrmReportEstoque
         End If
         P1.Value = 0
         Dim vConta1 As Long = 0
-        ' Each half is grouped on its own, and UNION joins rows only when every column is equal. A
+        ' Each half is grouped on its own, and UNION ALL keeps every row of both halves. A
         ' group split across ProducaoArc and Producao therefore shows as two rows. For example, 10
         ' archived units and 4 current ones give rows of 10 and 4 rather than 14, while the total
         ' label still adds both to 14. An empty CbAgrupa text means grouping by product and
@@ -555,7 +555,7 @@ Public Class FrmReportEstoque
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
                 "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' " & xFiltroLocale & xFiltroCod & xFiltroRg & xConf & xFiltroOP & xFiltroLote & " " & vbCrLf &
                 "group by OrdemProd.Lote,Produtos.Codigo,Produtos.Descricao,Locales.Locale" & vbCrLf &
-                "UNION" & vbCrLf &
+                "UNION ALL" & vbCrLf &
                 " select distinctrow OrdemProd.Lote,Produtos.Codigo,Produtos.Descricao,Locales.Locale,sum(Peso) as PesoTot,Sum(Estoque.Quant) as QuantTot from" & vbCrLf &
                 "((((Estoque inner join Producao on Producao.Etiqueta = Estoque.Etiqueta) left join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
@@ -567,7 +567,7 @@ Public Class FrmReportEstoque
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
                 "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' " & xFiltroLocale & xFiltroCod & xFiltroRg & xConf & xFiltroOP & xFiltroLote & " " & vbCrLf &
                 "group by OrdemProd.Lote,Produtos.Codigo,Produtos.Descricao,Locales.Locale" & vbCrLf &
-                "UNION" & vbCrLf &
+                "UNION ALL" & vbCrLf &
                 " select distinct OrdemProd.Lote,Produtos.Codigo,Produtos.Descricao,Locales.Locale,sum(Peso) as PesoTot,Sum(Estoque.Quant) as QuantTot from" & vbCrLf &
                 "((((Estoque inner join Producao on Producao.Etiqueta = Estoque.Etiqueta) left join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
@@ -579,7 +579,7 @@ Public Class FrmReportEstoque
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
                 "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' " & xFiltroLocale & xFiltroCod & xFiltroRg & xConf & xFiltroOP & xFiltroLote & " " & vbCrLf &
                 "group by OrdemProd.Lote,Produtos.Codigo,Produtos.Descricao,Locales.Locale" & vbCrLf &
-                "UNION" & vbCrLf &
+                "UNION ALL" & vbCrLf &
                 " select distinctrow OrdemProd.Lote,Produtos.Codigo,Produtos.Descricao,Locales.Locale,sum(Peso) as PesoTot,Sum(Estoque.Quant) as QuantTot from" & vbCrLf &
                 "((((Estoque inner join Producao on Producao.Etiqueta = Estoque.Etiqueta) left join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
@@ -593,7 +593,7 @@ Public Class FrmReportEstoque
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
                 "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' " & xFiltroLocale & xFiltroCod & xFiltroRg & xConf & xFiltroOP & xFiltroLote & " " & vbCrLf &
                 "group by  Pallet.RGPallet,Produtos.Codigo,Produtos.Descricao,Locales.Locale" & vbCrLf &
-                "UNION" & vbCrLf &
+                "UNION ALL" & vbCrLf &
                 " select distinctrow  Pallet.RGPallet,Produtos.Codigo,Produtos.Descricao,Locales.Locale,sum(Peso) as PesoTot,Sum(Estoque.Quant) as QuantTot from" & vbCrLf &
                 "((((Estoque inner join Producao on Producao.Etiqueta = Estoque.Etiqueta) left join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
@@ -605,7 +605,7 @@ Public Class FrmReportEstoque
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
                 "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' " & xFiltroLocale & xFiltroCod & xFiltroRg & xConf & xFiltroOP & xFiltroLote & " " & vbCrLf &
                 "group by  Pallet.RGPallet,Produtos.Codigo,Produtos.Descricao,Locales.Locale" & vbCrLf &
-                "UNION" & vbCrLf &
+                "UNION ALL" & vbCrLf &
                 " select distinct  Pallet.RGPallet,Produtos.Codigo,Produtos.Descricao,Locales.Locale,sum(Peso) as PesoTot,Sum(Estoque.Quant) as QuantTot from" & vbCrLf &
                 "((((Estoque inner join Producao on Producao.Etiqueta = Estoque.Etiqueta) left join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
@@ -617,7 +617,7 @@ Public Class FrmReportEstoque
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
                 "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' " & xFiltroLocale & xFiltroCod & xFiltroRg & xConf & xFiltroOP & xFiltroLote & " " & vbCrLf &
                 "group by  Pallet.RGPallet,Produtos.Codigo,Produtos.Descricao,Locales.Locale" & vbCrLf &
-                "UNION" & vbCrLf &
+                "UNION ALL" & vbCrLf &
                 " select distinctrow  Pallet.RGPallet,Produtos.Codigo,Produtos.Descricao,Locales.Locale,sum(Peso) as PesoTot,Sum(Estoque.Quant) as QuantTot from" & vbCrLf &
                 "((((Estoque inner join Producao on Producao.Etiqueta = Estoque.Etiqueta) left join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
@@ -632,7 +632,7 @@ Public Class FrmReportEstoque
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
                 "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' " & xFiltroLocale & xFiltroCod & xFiltroRg & xConf & xFiltroOP & xFiltroLote & " " & vbCrLf &
                 "group by Produtos.Codigo,Produtos.Descricao,Locales.Locale" & vbCrLf &
-                "UNION" & vbCrLf &
+                "UNION ALL" & vbCrLf &
                 " select distinctrow Produtos.Codigo,Produtos.Descricao,Locales.Locale,sum(Peso) as PesoTot,Sum(Estoque.Quant) as QuantTot from" & vbCrLf &
                 "((((Estoque inner join Producao on Producao.Etiqueta = Estoque.Etiqueta) left join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
@@ -644,7 +644,7 @@ Public Class FrmReportEstoque
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
                 "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' " & xFiltroLocale & xFiltroCod & xFiltroRg & xConf & xFiltroOP & xFiltroLote & " " & vbCrLf &
                 "group by Produtos.Codigo,Produtos.Descricao,Locales.Locale" & vbCrLf &
-                "UNION" & vbCrLf &
+                "UNION ALL" & vbCrLf &
                 " select distinct Produtos.Codigo,Produtos.Descricao,Locales.Locale,sum(Peso) as PesoTot,Sum(Estoque.Quant) as QuantTot from" & vbCrLf &
                 "((((Estoque inner join Producao on Producao.Etiqueta = Estoque.Etiqueta) left join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
@@ -656,7 +656,7 @@ Public Class FrmReportEstoque
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
                 "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' " & xFiltroLocale & xFiltroCod & xFiltroRg & xConf & xFiltroOP & xFiltroLote & " " & vbCrLf &
                 "group by Produtos.Codigo,Produtos.Descricao,Locales.Locale" & vbCrLf &
-                "UNION" & vbCrLf &
+                "UNION ALL" & vbCrLf &
                 " select distinctrow Produtos.Codigo,Produtos.Descricao,Locales.Locale,sum(Peso) as PesoTot,Sum(Estoque.Quant) as QuantTot from" & vbCrLf &
                 "((((Estoque inner join Producao on Producao.Etiqueta = Estoque.Etiqueta) left join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
                 "left join Locales on Locales.idLocale = Estoque.idLocale) left join Pallet on Estoque.idPallet = Pallet.IdPallet) left join Produtos on Estoque.idProduto = Produtos.idProduto " & vbCrLf &
@@ -885,7 +885,11 @@ Public Class FrmReportEstoque
         If C1F2.Rows.Count <= 0 Then Exit Sub
         If C1F2.MouseCol <= 1 Then Exit Sub
         If C1F2.MouseRow <= 0 Then Exit Sub
-        Clipboard.SetText(C1F2.Item(C1F2.Row, C1F2.Col))
+        Try
+            Clipboard.SetText(C1F2.Item(C1F2.Row, C1F2.Col))
+        Catch ecc As Exception
+            MsgBox(ecc.Message, MsgBoxStyle.Critical)
+        End Try
 
     End Sub
     ''' <summary>
