@@ -21,7 +21,8 @@ Partial Public Class FrmReportVendas
         ' This takes the hour, minute and second off Now but keeps milliseconds, e.g. 14:35:20.417
         ' becomes 00:00:00.417. CarregaOP formats to whole seconds, so the filter still starts at
         ' midnight.
-        DtDal.Value = Now.AddHours(Now.Hour * -1).AddMinutes(Now.Minute * -1).AddSeconds(Now.Second * -1)
+        Dim agora As DateTime = Now
+        DtDal.Value = agora.AddHours(agora.Hour * -1).AddMinutes(agora.Minute * -1).AddSeconds(agora.Second * -1)
 
         DtAl.Value = Now
         CarregaProdutos()
@@ -39,6 +40,7 @@ Partial Public Class FrmReportVendas
         ArrayDoc.Add(New CaricaCombo(0, "SELECIONAR PRODUTO"))
         RsCadOP = New ADODB.Recordset
         StrSelect = "select idProduto,Descricao from Produtos order by descricao"
+        Try
         RsCadOP.Open(StrSelect, ConnGold, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockUnspecified)
         If RsCadOP.RecordCount > 0 Then
             While RsCadOP.EOF = False
@@ -49,8 +51,10 @@ Partial Public Class FrmReportVendas
 
         RsCadOP.Close()
         RsCadOP = Nothing
+        Finally
         ConnGold.Close()
         ConnGold = Nothing
+        End Try
 
         ' These names must match the property names of CaricaCombo, because the ComboBox binds its
         ' items by name.
@@ -92,6 +96,7 @@ Partial Public Class FrmReportVendas
         End If
 
 
+        Try
         RsCadOP.Open(StrSelect, ConnGold, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockUnspecified)
         ' An empty result leaves only the blank entry in the list.
         If RsCadOP.RecordCount > 0 Then
@@ -102,8 +107,10 @@ Partial Public Class FrmReportVendas
         End If
         RsCadOP.Close()
         RsCadOP = Nothing
+        Finally
         ConnGold.Close()
         ConnGold = Nothing
+        End Try
 
         CbOrdemProd.DisplayMember = "Descrizione"
         CbOrdemProd.ValueMember = "Valor"
