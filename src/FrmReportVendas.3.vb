@@ -26,6 +26,7 @@ Partial Public Class FrmReportVendas
         C1F1.Rows.Count = 1
         C1F1.Rows(0).Height = 55
         Dim C As ADODB.Connection = ConectarDB()
+        Try
 
         ' Blank or whitespace-only text leaves the shipment-order filter off.
         If TxtOE.Text.Trim = "" Then
@@ -164,11 +165,13 @@ Partial Public Class FrmReportVendas
         R = Nothing
         P1.Value = 0
 
-        ' Both recordsets share this one connection, so it is closed only after the second pass.
-        C.Close()
-        C = Nothing
-        C1F1.EndUpdate()
-        Cursor = Cursors.Default
+        Finally
+            C1F1.EndUpdate()
+            Cursor = Cursors.Default
+            ' Both recordsets share this one connection, so it is closed only after the second pass.
+            C.Close()
+            C = Nothing
+        End Try
         ' With a comma-grouping culture, 1234 items and 5678.5 kg display as "Total: 1,234 (Peso
         ' Total: 5,678.50 Kg)".
         LblTotale.Text = "Total: " & Format(xTotalLote, "N0") & " (Peso Total: " & Format(xTotalPeso, "N2") & " Kg)"
