@@ -99,19 +99,17 @@ Partial Public Class FrmReportVendas
             ' production, order, shipping or product row. The left joins keep tags with no
             ' customer or no pallet, grouped under a null key that the loop shows as empty text.
             If vDataBaseTipo = "MySQL" Then
-                ' Each query is the UNION of two selects with the same columns. The first reads
+                ' Each query is the UNION ALL of two selects with the same columns. The first reads
                 ' tags from ProducaoArc and the second from Producao, and each half gets the
-                ' filter strings built for its own table. UNION drops a row only when every column
-                ' matches. A lot found in both tables therefore normally shows as two grid rows,
-                ' one per half. A fully identical pair collapses into one row and is counted once
-                ' in the totals.
+                ' filter strings built for its own table. UNION ALL keeps every row of both halves,
+                ' so a lot found in both tables shows as two grid rows, one per half.
                 SVideo = "select distinctrow OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
             "from " & vbCrLf &
             "(((((EstoqueVendido inner join ProducaoArc on ProducaoArc.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on ProducaoArc.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
             "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
             "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
             "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao " & vbCrLf &
-            "UNION" & vbCrLf &
+            "UNION ALL" & vbCrLf &
             "select distinctrow OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
             "from " & vbCrLf &
             "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
@@ -128,7 +126,7 @@ Partial Public Class FrmReportVendas
                     "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
                     "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
                     "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao" & vbCrLf &
-                    "UNION" & vbCrLf &
+                    "UNION ALL" & vbCrLf &
                     "select distinct OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
                     "from " & vbCrLf &
                     "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
@@ -144,7 +142,7 @@ Partial Public Class FrmReportVendas
             "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
             "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
             "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao" & vbCrLf &
-            "UNION " & vbCrLf &
+            "UNION ALL" & vbCrLf &
             "select distinctrow OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
             "from " & vbCrLf &
             "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
@@ -162,7 +160,7 @@ Partial Public Class FrmReportVendas
             "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
             "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
             "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  Date(ProducaoArc.DataHora),OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao " & vbCrLf &
-            "UNION" & vbCrLf &
+            "UNION ALL" & vbCrLf &
             "select distinctrow Date(Producao.DataHora) as DataHora,OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
             "from " & vbCrLf &
             "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
@@ -170,33 +168,33 @@ Partial Public Class FrmReportVendas
             "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto)  left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
             "where Producao.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  Producao.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' and Producao.Conferido = 1 " & SOE & SR & WhereCliente & WhereOrdemProd & WhereLote & WhereRG & " group by  Date(Producao.DataHora) ,OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao"
             ElseIf vDataBaseTipo = "SQLServer" Then
-                SVideo = "select distinct OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
+                SVideo = "select distinct cast(ProducaoArc.DataHora as date) as DataHora,OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
                      "from " & vbCrLf &
                      "(((((EstoqueVendido inner join ProducaoArc on ProducaoArc.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on ProducaoArc.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
                      "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
                      "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
-                     "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao" & vbCrLf &
-                     "UNION" & vbCrLf &
-                     "select distinct OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
+                     "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  cast(ProducaoArc.DataHora as date),OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao" & vbCrLf &
+                     "UNION ALL" & vbCrLf &
+                     "select distinct cast(Producao.DataHora as date) as DataHora,OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
                      "from " & vbCrLf &
                      "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
                      "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
                      "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto)  left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
-                     "where Producao.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  Producao.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' and Producao.Conferido = 1 " & SOE & SR & WhereCliente & WhereOrdemProd & WhereLote & WhereRG & " group by  OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao" & vbCrLf & vbCrLf
+                     "where Producao.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  Producao.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' and Producao.Conferido = 1 " & SOE & SR & WhereCliente & WhereOrdemProd & WhereLote & WhereRG & " group by  cast(Producao.DataHora as date),OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao" & vbCrLf & vbCrLf
             Else
-                SVideo = "select distinctrow OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
+                SVideo = "select distinctrow Date(ProducaoArc.DataHora) as DataHora,OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
             "from " & vbCrLf &
             "(((((EstoqueVendido inner join ProducaoArc on ProducaoArc.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on ProducaoArc.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
             "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
             "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
-            "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao" & vbCrLf &
-            "UNION " & vbCrLf &
-            "select distinctrow OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
+            "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  Date(ProducaoArc.DataHora),OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao" & vbCrLf &
+            "UNION ALL" & vbCrLf &
+            "select distinctrow Date(Producao.DataHora) as DataHora,OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
             "from " & vbCrLf &
             "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
             "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
             "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto)  left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
-            "where Producao.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  Producao.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' and Producao.Conferido = 1 " & SOE & SR & WhereCliente & WhereOrdemProd & WhereLote & WhereRG & " group by  OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao"
+            "where Producao.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  Producao.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' and Producao.Conferido = 1 " & SOE & SR & WhereCliente & WhereOrdemProd & WhereLote & WhereRG & " group by  Date(Producao.DataHora),OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao"
             End If
         ElseIf CbAgrupa.Text = "Pallet" Then
             If vDataBaseTipo = "MySQL" Then
@@ -206,7 +204,7 @@ Partial Public Class FrmReportVendas
             "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
             "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
             "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  Pallet.RGPallet,Produtos.Codigo, Produtos.Descricao" & vbCrLf &
-            "UNION" & vbCrLf &
+            "UNION ALL" & vbCrLf &
             "select distinctrow Pallet.RGPallet,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
             "from " & vbCrLf &
             "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
@@ -220,7 +218,7 @@ Partial Public Class FrmReportVendas
                     "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
                     "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
                     "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  Pallet.RGPallet,Produtos.Codigo, Produtos.Descricao" & vbCrLf &
-                    "UNION" & vbCrLf &
+                    "UNION ALL" & vbCrLf &
                     "select distinct Pallet.RGPallet,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
                     "from " & vbCrLf &
                     "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
@@ -234,7 +232,7 @@ Partial Public Class FrmReportVendas
             "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
             "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
             "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  Pallet.RGPallet,Produtos.Codigo, Produtos.Descricao" & vbCrLf &
-            "UNION" & vbCrLf &
+            "UNION ALL" & vbCrLf &
             "select distinctrow Pallet.RGPallet,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
             "from " & vbCrLf &
             "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
@@ -250,7 +248,7 @@ Partial Public Class FrmReportVendas
             "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
             "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
             "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  Clientes.RazaoSocial,Produtos.Codigo, Produtos.Descricao" & vbCrLf &
-            "UNION" & vbCrLf &
+            "UNION ALL" & vbCrLf &
             "select distinctrow Clientes.RazaoSocial,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
             "from " & vbCrLf &
             "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
@@ -264,7 +262,7 @@ Partial Public Class FrmReportVendas
             "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
             "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
             "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  Clientes.RazaoSocial,Produtos.Codigo, Produtos.Descricao" & vbCrLf &
-            "UNION" & vbCrLf &
+            "UNION ALL" & vbCrLf &
             "select distinct Clientes.RazaoSocial,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
             "from " & vbCrLf &
             "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
@@ -278,7 +276,7 @@ Partial Public Class FrmReportVendas
             "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
             "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
             "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  Clientes.RazaoSocial,Produtos.Codigo, Produtos.Descricao" & vbCrLf &
-            "UNION" & vbCrLf &
+            "UNION ALL" & vbCrLf &
             "select distinctrow Clientes.RazaoSocial,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
             "from " & vbCrLf &
             "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
@@ -298,7 +296,7 @@ Partial Public Class FrmReportVendas
                 "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
                 "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
                 "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  Clientes.CodigoERP, Clientes.RazaoSocial,Expedicao.CodigoERP,Produtos.Codigo, Produtos.Descricao" & vbCrLf &
-                "UNION" & vbCrLf &
+                "UNION ALL" & vbCrLf &
                 "select distinctrow Clientes.CodigoERP, Clientes.RazaoSocial,Expedicao.CodigoERP as  NumeroOE,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
                 "from " & vbCrLf &
                 "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
@@ -312,7 +310,7 @@ Partial Public Class FrmReportVendas
                 "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
                 "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
                 "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  Clientes.CodigoERP, Clientes.RazaoSocial,Expedicao.CodigoERP,Produtos.Codigo, Produtos.Descricao" & vbCrLf &
-                "UNION" & vbCrLf &
+                "UNION ALL" & vbCrLf &
                 "select distinct Clientes.CodigoERP, Clientes.RazaoSocial,Expedicao.CodigoERP as  NumeroOE,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
                 "from " & vbCrLf &
                 "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
@@ -327,7 +325,7 @@ Partial Public Class FrmReportVendas
             "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbCrLf &
             "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbCrLf &
             "where ProducaoArc.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  ProducaoArc.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SOE & ST & WhereCliente & WhereOE & WhereLote & WhereRG & " group by  Clientes.CodigoERP, Clientes.RazaoSocial,Expedicao.CodigoERP,Produtos.Codigo, Produtos.Descricao" & vbCrLf &
-            "UNION" & vbCrLf &
+            "UNION ALL" & vbCrLf &
             "select distinctrow Clientes.CodigoERP, Clientes.RazaoSocial,Expedicao.CodigoERP as  NumeroOE,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbCrLf &
             "from " & vbCrLf &
             "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbCrLf &
@@ -340,6 +338,7 @@ Partial Public Class FrmReportVendas
         ' The wait cursor stays from the query run until the totals label is written.
         Me.Cursor = Cursors.WaitCursor
         Tb = New Recordset
+        Try
         ' The keyset cursor is what makes RecordCount return the real number of rows. With a
         ' forward-only cursor ADO reports -1, the test below fails and the grid stays empty even
         ' when rows exist.
@@ -446,15 +445,17 @@ Partial Public Class FrmReportVendas
                 Tb.MoveNext()
             Loop
         End If
-        ' The recordset and the connection are closed only after the loop has read every row.
+        Finally
+        ' The recordset and the connection are closed once the loop has ended or failed.
         ' After that the grid leaves update mode and the cursor is restored.
-        Tb.Close()
+        If Tb.State <> ObjectStateEnum.adStateClosed Then Tb.Close()
         Tb = Nothing
         P1.Value = 0
         cn.Close()
         cn = Nothing
         C1F2.EndUpdate()
         Me.Cursor = Cursors.Default
+        End Try
         ' N0 and N2 follow the current culture. 1234 tags weighing 5678.9 kg read "Total: 1,234
         ' (Peso Total: 5,678.90 Kg)" under en-US and "1.234" and "5.678,90" under pt-BR. With no
         ' records the label reads 0 and 0.00.
