@@ -117,7 +117,8 @@ Partial Public Class FrmReportVendas
         If C1F1.Rows.Count > 0 Then
             If C1F1.MouseCol > 1 Then
                 If C1F1.MouseRow > 0 Then
-                    Clipboard.SetText(C1F1(C1F1.Row, C1F1.Col))
+                    Dim xTexto As String = Convert.ToString(C1F1(C1F1.Row, C1F1.Col))
+                    If xTexto <> "" Then Clipboard.SetText(xTexto)
                 End If
             End If
 
@@ -189,7 +190,7 @@ Partial Public Class FrmReportVendas
 
         End If
 
-        If LblCliente.Text = "Cliente" Then
+        If LblCliente.Text = "Cliente" OrElse LblCliente.Text = "Nao Selecionado" Then
             xClie = "TODOS"
         Else
             xClie = "Cliente: " & LblCliente.Text & vbNewLine
@@ -251,7 +252,8 @@ Partial Public Class FrmReportVendas
         If C1F2.Rows.Count > 0 Then
             If C1F2.MouseCol > 1 Then
                 If C1F2.MouseRow > 0 Then
-                    Clipboard.SetText(C1F2(C1F2.Row, C1F2.Col))
+                    Dim xTexto As String = Convert.ToString(C1F2(C1F2.Row, C1F2.Col))
+                    If xTexto <> "" Then Clipboard.SetText(xTexto)
                 End If
             End If
         End If
