@@ -159,6 +159,7 @@ Public Class FrmRomaneios
             xIdCliente = ModuloSupervisorio.vClienteSel
             CarregaDadosCliente(xIdCliente)
         Else
+            xIdCliente = 0
             LblCliente.Text = "Nao Selecionado"
         End If
 
