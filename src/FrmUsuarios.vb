@@ -13,7 +13,7 @@ Public Class FrmUsuarios
     End Sub
 
     Private Sub Carregausers()
-        Dim RS As Recordset
+        Dim RS As Recordset = Nothing
         Dim xSql As String = ""
         Dim conexao As Connection = New Connection
         C1F1.BeginUpdate()
@@ -53,9 +53,12 @@ Public Class FrmUsuarios
             RS = Nothing
             conexao.Close()
             conexao = Nothing
-            C1F1.EndUpdate()
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            If RS IsNot Nothing AndAlso RS.State = ObjectStateEnum.adStateOpen Then RS.Close()
+            If conexao IsNot Nothing AndAlso conexao.State = ObjectStateEnum.adStateOpen Then conexao.Close()
+            C1F1.EndUpdate()
         End Try
     End Sub
 
