@@ -33,6 +33,7 @@ Public Class FrmUtility
 		Try
 			cn.DefaultDatabase = xBancoDeDados
 		Catch ex As Exception
+			cn.Close()
 			Exit Sub
 		End Try
 
@@ -235,6 +236,9 @@ Public Class FrmUtility
 					xSL = "update Estoquevendido set idOrdemProd = " & Str(IIf(IsDBNull(rs1.Fields("IdOrdemProd").Value), 0, rs1.Fields("idOrdemProd").Value)) & " where etiqueta = '" & DoubleApice(xEtiqueta) & "'"
 					cn.Execute(xSL)
 				End If
+
+				rs1.Close()
+				rs1 = Nothing
 
 				i = i + 1
 				P1.Value = i
