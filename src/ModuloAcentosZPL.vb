@@ -20,12 +20,12 @@ Module ModuloAcentosZPL
         xDados = xDados.Replace("É", "\90")
         xDados = xDados.Replace("Ê", "\D2")
         xDados = xDados.Replace("ì", "\8D")
-        xDados = xDados.Replace("í", "\8D")
+        xDados = xDados.Replace("í", "\A1")
         xDados = xDados.Replace("ò", "\95")
         xDados = xDados.Replace("ó", "\A2")
         xDados = xDados.Replace("õ", "\E4")
         xDados = xDados.Replace("ô", "\93")
-        xDados = xDados.Replace("Ó", "\E3")
+        xDados = xDados.Replace("Ó", "\E0")
         xDados = xDados.Replace("Õ", "\E5")
         xDados = xDados.Replace("Ô", "\E2")
         xDados = xDados.Replace("ù", "\97")
@@ -139,6 +139,9 @@ Module ModuloAcentosZPL
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
             vRetorno = eptZPL
+        Finally
+            txtOrigem.Dispose()
+            txtDestino.Dispose()
         End Try
         Return vRetorno
     End Function
