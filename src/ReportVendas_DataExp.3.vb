@@ -20,11 +20,13 @@ Partial Public Class ReportVendas_DataExp
 
         ' Repainting stays suspended until EndUpdate, which runs after both passes.
         C1F1.BeginUpdate()
+        Dim Cn As Connection = Nothing
+        Try
         C1F1.Clear(ClearFlags.UserData)
         ' Only the header row is kept, so each new search starts from an empty grid.
         C1F1.Rows.Count = 1
         C1F1.Rows(0).Height = 55
-        Dim Cn As Connection = ModuloSupervisorio.ConectarDB
+        Cn = ModuloSupervisorio.ConectarDB
         If TxtOE.Text.Trim = "" Then
             SQL3 = ""
         Else
@@ -195,10 +197,12 @@ Partial Public Class ReportVendas_DataExp
 
         P1.Value = 0
 
-        Cn.Close()
-        Cn = Nothing
-        C1F1.EndUpdate()
-        Me.Cursor = Cursors.Default
+        Finally
+            If Cn IsNot Nothing AndAlso Cn.State <> ObjectStateEnum.adStateClosed Then Cn.Close()
+            Cn = Nothing
+            C1F1.EndUpdate()
+            Me.Cursor = Cursors.Default
+        End Try
 
 
         ' As an example, 1234 labels weighing 5678.5 kg show as "Total: 1,234 (Peso Total:
