@@ -28,6 +28,7 @@ Partial Public Class ReportVendas_DataExp
         ' Rows.Count to 1 keeps only header row 0, and the height of 55 leaves room for the header
         ' captions.
         C1F2.BeginUpdate()
+        Try
         C1F2.Clear(C1.Win.C1FlexGrid.ClearFlags.UserData)
         C1F2.Rows.Count = 1
         ' The data table mirrors the grid one row for one row. Its columns OE, Descricao, Produto,
@@ -109,7 +110,7 @@ Partial Public Class ReportVendas_DataExp
                    "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                    "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
                    "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by  OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao " & vbNewLine & _
-                   "UNION" & vbNewLine &
+                   "UNION ALL" & vbNewLine &
                    "select distinctrow OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                    "from " & vbNewLine &
                    "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
@@ -127,7 +128,7 @@ Partial Public Class ReportVendas_DataExp
                    "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                    "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
                    "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by  OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao" & vbNewLine & _
-                   "UNION" & vbNewLine &
+                   "UNION ALL" & vbNewLine &
                    "select distinct OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                    "from " & vbNewLine &
                    "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
@@ -144,7 +145,7 @@ Partial Public Class ReportVendas_DataExp
                    "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                    "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
                    "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by  OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao" & vbNewLine & _
-                   "UNION " & vbNewLine &
+                   "UNION ALL" & vbNewLine &
                    "select distinctrow OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                    "from " & vbNewLine &
                    "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
@@ -164,7 +165,7 @@ Partial Public Class ReportVendas_DataExp
                "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
                "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by  Date(ProducaoArc.DataHora),OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao " & vbNewLine & _
-               "UNION" & vbNewLine &
+               "UNION ALL" & vbNewLine &
                "select distinctrow Date(Producao.DataHora) as DataHora,OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                "from " & vbNewLine &
                "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
@@ -180,7 +181,7 @@ Partial Public Class ReportVendas_DataExp
                "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
                "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by CAST(producaoarc.datahora As date), OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao" & vbNewLine &
-               "UNION" & vbNewLine &
+               "UNION ALL" & vbNewLine &
                "select distinct CAST(producao.datahora As date) as DataHora, OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                "from " & vbNewLine &
                "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
@@ -189,19 +190,19 @@ Partial Public Class ReportVendas_DataExp
                "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' and Producao.Conferido = 1 " & SqlW4 & SqlW & SqlW1 & SqlW2 & SqlW3 & SqlW5 & " group by CAST(producao.datahora As date), OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao" & vbNewLine &
                vbNewLine
             Else
-                Sql = "select distinctrow OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
+                Sql = "select distinctrow Date(ProducaoArc.DataHora) as DataHora,OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                "from " & vbNewLine &
                "(((((EstoqueVendido inner join ProducaoArc on ProducaoArc.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on ProducaoArc.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
                "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
-               "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by  OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao" & vbNewLine & _
-               "UNION " & vbNewLine &
-               "select distinctrow OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
+               "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by  Date(ProducaoArc.DataHora),OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao" & vbNewLine & _
+               "UNION ALL" & vbNewLine &
+               "select distinctrow Date(Producao.DataHora) as DataHora,OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                "from " & vbNewLine &
                "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
                "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto)  left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
-               "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' and Producao.Conferido = 1 " & SqlW4 & SqlW & SqlW1 & SqlW2 & SqlW3 & SqlW5 & " group by  OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao"
+               "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "' and Producao.Conferido = 1 " & SqlW4 & SqlW & SqlW1 & SqlW2 & SqlW3 & SqlW5 & " group by  Date(Producao.DataHora) ,OrdemProd.Lote,Produtos.Codigo, Produtos.Descricao"
             End If
         ElseIf CbAgrupa.Text = "Pallet" Then
             If vDataBaseTipo = "MySQL" Then
@@ -213,7 +214,7 @@ Partial Public Class ReportVendas_DataExp
                    "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                    "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
                    "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by  Pallet.RGPallet,Produtos.Codigo, Produtos.Descricao" & vbNewLine & _
-                   "UNION" & vbNewLine &
+                   "UNION ALL" & vbNewLine &
                    "select distinctrow Pallet.RGPallet,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                    "from " & vbNewLine &
                    "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
@@ -227,7 +228,7 @@ Partial Public Class ReportVendas_DataExp
                    "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                    "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
                    "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by  Pallet.RGPallet,Produtos.Codigo, Produtos.Descricao" & vbNewLine & _
-                   "UNION" & vbNewLine &
+                   "UNION ALL" & vbNewLine &
                    "select distinct Pallet.RGPallet,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                    "from " & vbNewLine &
                    "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
@@ -241,7 +242,7 @@ Partial Public Class ReportVendas_DataExp
                    "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                    "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
                    "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by  Pallet.RGPallet,Produtos.Codigo, Produtos.Descricao" & vbNewLine & _
-                   "UNION" & vbNewLine &
+                   "UNION ALL" & vbNewLine &
                    "select distinctrow Pallet.RGPallet,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                    "from " & vbNewLine &
                    "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
@@ -261,7 +262,7 @@ Partial Public Class ReportVendas_DataExp
                    "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                    "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
                    "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by  Clientes.CodigoERP,Clientes.RazaoSocial,Produtos.Codigo, Produtos.Descricao" & vbNewLine & _
-                   "UNION" & vbNewLine &
+                   "UNION ALL" & vbNewLine &
                    "select distinctrow Clientes.CodigoERP,Clientes.RazaoSocial,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                    "from " & vbNewLine &
                    "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
@@ -275,7 +276,7 @@ Partial Public Class ReportVendas_DataExp
                    "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                    "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
                    "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by Clientes.CodigoERP, Clientes.RazaoSocial,Produtos.Codigo, Produtos.Descricao" & vbNewLine & _
-                   "UNION" & vbNewLine &
+                   "UNION ALL" & vbNewLine &
                    "select distinct Clientes.CodigoERP, Clientes.RazaoSocial,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                    "from " & vbNewLine &
                    "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
@@ -289,7 +290,7 @@ Partial Public Class ReportVendas_DataExp
                     "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                     "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
                     "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by  Clientes.CodigoERP,Clientes.RazaoSocial,Produtos.Codigo, Produtos.Descricao" & vbNewLine &
-                    "UNION" & vbNewLine &
+                    "UNION ALL" & vbNewLine &
                     "select distinctrow Clientes.CodigoERP,Clientes.RazaoSocial,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                     "from " & vbNewLine &
                     "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
@@ -310,7 +311,7 @@ Partial Public Class ReportVendas_DataExp
                          "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                          "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
                          "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by  Clientes.CodigoERP, Clientes.RazaoSocial,Expedicao.CodigoERP,Produtos.Codigo, Produtos.Descricao" & vbNewLine &
-                         "UNION" & vbNewLine &
+                         "UNION ALL" & vbNewLine &
                          "select distinctrow Clientes.CodigoERP, Clientes.RazaoSocial,Expedicao.CodigoERP as  NumeroOE,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                          "from " & vbNewLine &
                          "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
@@ -324,7 +325,7 @@ Partial Public Class ReportVendas_DataExp
                          "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                          "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
                          "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by  Clientes.CodigoERP, Clientes.RazaoSocial,Expedicao.CodigoERP,Produtos.Codigo, Produtos.Descricao" & vbNewLine &
-                         "UNION" & vbNewLine &
+                         "UNION ALL" & vbNewLine &
                          "select distinct Clientes.CodigoERP, Clientes.RazaoSocial,Expedicao.CodigoERP as  NumeroOE,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                          "from " & vbNewLine &
                          "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
@@ -338,7 +339,7 @@ Partial Public Class ReportVendas_DataExp
                          "inner join Expedicao on Expedicao.idExpedicao = EstoqueVendido.idExpedicao) left join Clientes on Expedicao.idClientes = Clientes.IdClientes)" & vbNewLine &
                          "inner join Produtos on EstoqueVendido.idProduto = Produtos.idProduto) left join Pallet on EstoqueVendido.idPallet = Pallet.idPallet " & vbNewLine &
                          "where EstoqueVendido.DataHora >= '" & Format(DtDal.Value, "yyyy-MM-dd HH:mm:ss") & "' and  EstoqueVendido.DataHora <= '" & Format(DtAl.Value, "yyyy-MM-dd HH:mm:ss") & "'  and ProducaoArc.Conferido = 1 " & SqlW4 & SqlW6 & SqlW1 & SqlW7 & SqlW3 & SqlW5 & " group by  Clientes.CodigoERP, Clientes.RazaoSocial,Expedicao.CodigoERP,Produtos.Codigo, Produtos.Descricao" & vbNewLine &
-                         "UNION" & vbNewLine &
+                         "UNION ALL" & vbNewLine &
                          "select distinctrow Clientes.CodigoERP, Clientes.RazaoSocial,Expedicao.CodigoERP as  NumeroOE,Produtos.Codigo, Produtos.Descricao, sum(EstoqueVendido.Peso) as TotPeso, count(EstoqueVendido.Etiqueta) as QtTot" & vbNewLine &
                          "from " & vbNewLine &
                          "(((((EstoqueVendido inner join Producao on Producao.Etiqueta = EstoqueVendido.Etiqueta) inner join OrdemProd on Producao.IdOrdemProd = OrdemProd.idOrdemProd)" & vbNewLine &
@@ -534,6 +535,14 @@ Partial Public Class ReportVendas_DataExp
         ' 42 (Peso Total: 350.75 Kg)". N0 and N2 follow the current culture's separators, so
         ' 1234.5 kg shows as "1,234.50" under en-US and "1.234,50" under pt-BR.
         LblTotale.Text = "Total: " & Format(TotQtTot, "N0") & " (Peso Total: " & Format(TotPeso, "N2") & " Kg)"
+        Catch
+            If RdC IsNot Nothing AndAlso RdC.State <> ObjectStateEnum.adStateClosed Then RdC.Close()
+            If RdT IsNot Nothing AndAlso RdT.State <> ObjectStateEnum.adStateClosed Then RdT.Close()
+            If Db IsNot Nothing AndAlso Db.State <> ObjectStateEnum.adStateClosed Then Db.Close()
+            C1F2.EndUpdate()
+            Me.Cursor = Cursors.Default
+            Throw
+        End Try
     End Sub
 
 #End Region
