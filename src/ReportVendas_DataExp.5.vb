@@ -103,7 +103,8 @@ Partial Public Class ReportVendas_DataExp
             ' which a double-click moves under the mouse.
             If C1F1.MouseCol > 1 Then
                 If C1F1.MouseRow > 0 Then
-                    Clipboard.SetText(C1F1(C1F1.Row, C1F1.Col))
+                    Dim vTexto As String = Convert.ToString(C1F1(C1F1.Row, C1F1.Col))
+                    If vTexto <> "" Then Clipboard.SetText(vTexto)
                 End If
             End If
         End If
@@ -224,7 +225,8 @@ Partial Public Class ReportVendas_DataExp
         If C1F2.Rows.Count > 0 Then
             If C1F2.MouseCol > 1 Then
                 If C1F2.MouseRow > 0 Then
-                    Clipboard.SetText(C1F2(C1F2.Row, C1F2.Col))
+                    Dim vTexto As String = Convert.ToString(C1F2(C1F2.Row, C1F2.Col))
+                    If vTexto <> "" Then Clipboard.SetText(vTexto)
                 End If
             End If
         End If
