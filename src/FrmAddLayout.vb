@@ -91,17 +91,16 @@ Public Class FrmAddLayout
             If CType(CbTipoLayout.SelectedItem, CaricaCombo).Valor = 2 Then
                 xIsCopia = True
             End If
-            ' Reads back the new id as the highest idEtiquetas, so this relies on the row just
-            ' inserted having the largest id. MySQL and the fallback branch use LIMIT, SQL Server
-            ' uses TOP.
+            ' Reads back the id that this connection's insert generated. MySQL and the fallback
+            ' branch use LAST_INSERT_ID(), SQL Server @@IDENTITY.
             If xIsCopia = True Then
                 rsConsult = New ADODB.Recordset
                 If vDataBaseTipo = "MySQL" Then
-                    xSQL = "select idEtiquetas from Etiquetas order by idEtiquetas desc limit 1"
+                    xSQL = "select LAST_INSERT_ID() as idEtiquetas"
                 ElseIf vDataBaseTipo = "SQLServer" Then
-                    xSQL = "select top 1 idEtiquetas from Etiquetas order by idEtiquetas desc "
+                    xSQL = "select @@IDENTITY as idEtiquetas"
                 Else
-                    xSQL = "select idEtiquetas from Etiquetas order by idEtiquetas desc limit 1"
+                    xSQL = "select LAST_INSERT_ID() as idEtiquetas"
                 End If
 
                 rsConsult.Open(xSQL, cn, 1, -1)

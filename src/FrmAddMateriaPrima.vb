@@ -260,19 +260,18 @@ Public Class FrmAddMateriaPrima
             Conec = ModuloSupervisorio.ConectarDB()
             BtEditar.Enabled = False
             BtExcluir.Enabled = False
-            ' The new id is read back as the highest idMateriaPrima, so this query has to follow
-            ' the insert directly. SQL Server needs TOP; MySQL and any other database type use
-            ' LIMIT.
+            ' The new id is read back as the one this connection's insert generated: @@IDENTITY on
+            ' SQL Server, LAST_INSERT_ID() on MySQL and any other database type.
             tSQL = "insert into MateriaPrima (descricao) values ('')"
             Conec.Execute(tSQL)
             rs = New Recordset
             If vDataBaseTipo = "MySQL" Then
-                tSQL = "select idMateriaPrima from MateriaPrima order by idMateriaPrima desc limit 1"
+                tSQL = "select LAST_INSERT_ID() as idMateriaPrima"
             Else
                 If vDataBaseTipo = "SQLServer" Then
-                    tSQL = "select top 1 idMateriaPrima from MateriaPrima order by idMateriaPrima desc "
+                    tSQL = "select @@IDENTITY as idMateriaPrima"
                 Else
-                    tSQL = "select idMateriaPrima from MateriaPrima order by idMateriaPrima desc limit 1"
+                    tSQL = "select LAST_INSERT_ID() as idMateriaPrima"
                 End If
             End If
             rs.Open(tSQL, Conec, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockUnspecified)

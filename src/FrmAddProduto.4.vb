@@ -127,19 +127,19 @@ Partial Public Class FrmAddProduto
             Me.BtEditar.Enabled = False
             Me.BtExcluir.Enabled = False
             Dim sSQL As String
-            ' The product row is created blank right away. Its id is then taken as the highest
-            ' idProduto, and "Salvar" later fills that row with an update.
+            ' The product row is created blank right away. Its id is then read back as the one this
+            ' connection's insert generated, and "Salvar" later fills that row with an update.
             sSQL = "insert into Produtos (descricao) values ('')"
             vConect.Execute(sSQL, , -1)
             Dim rs As ADODB.Recordset
             rs = New ADODB.Recordset
-            ' Any database type other than SQLServer uses the LIMIT form, the same as MySQL.
+            ' Any database type other than SQLServer uses LAST_INSERT_ID(), the same as MySQL.
             If vDataBaseTipo = "MySQL" Then
-                sSQL = "select idProduto from produtos order by idProduto desc limit 1"
+                sSQL = "select LAST_INSERT_ID() as idProduto"
             ElseIf vDataBaseTipo = "SQLServer" Then
-                sSQL = "select top 1 idProduto from produtos order by idProduto desc "
+                sSQL = "select @@IDENTITY as idProduto"
             Else
-                sSQL = "select idProduto from produtos order by idProduto desc limit 1"
+                sSQL = "select LAST_INSERT_ID() as idProduto"
             End If
 
             rs.Open(sSQL, vConect, ADODB.CursorTypeEnum.adOpenKeyset)

@@ -153,13 +153,13 @@ Partial Public Class FrmExpedicao
             Rst = New Recordset
             'gera o numero do romaneio
             If vDataBaseTipo = "MySQL" Then
-                ' The new manifest's id is read back as the highest idExpedicao. This read must
-                ' directly follow the insert above so that it picks up that row.
-                Strsql = "select idexpedicao from expedicao order by idexpedicao desc limit 1"
+                ' The new manifest's id is read back as the one that the insert above generated on
+                ' this connection.
+                Strsql = "select LAST_INSERT_ID() as idexpedicao"
             ElseIf vDataBaseTipo = "SQLServer" Then
-                Strsql = "select top 1 idexpedicao from expedicao order by idexpedicao desc "
+                Strsql = "select @@IDENTITY as idexpedicao"
             Else
-                Strsql = "select idexpedicao from expedicao order by idexpedicao desc limit 1"
+                Strsql = "select LAST_INSERT_ID() as idexpedicao"
             End If
 
             Rst.Open((Strsql), cnn, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockUnspecified)

@@ -1145,14 +1145,14 @@ Public Class FrmLayout
                     c.Execute(sSql)
 
                     rs = New ADODB.Recordset
-                    ' The new id is taken as the highest idEtiquetas after the insert. SQL Server
-                    ' needs TOP 1; MySQL and any other type use LIMIT 1.
+                    ' The new id is the one this connection's insert generated: @@IDENTITY on SQL
+                    ' Server, LAST_INSERT_ID() on MySQL and any other type.
                     If vDataBaseTipo = "MySQL" Then
-                        sSql = "select idEtiquetas from Etiquetas order by idEtiquetas desc limit 1"
+                        sSql = "select LAST_INSERT_ID() as idEtiquetas"
                     ElseIf vDataBaseTipo = "SQLServer" Then
-                        sSql = "select top 1 idEtiquetas  from Etiquetas order by idEtiquetas desc"
+                        sSql = "select @@IDENTITY as idEtiquetas"
                     Else
-                        sSql = "select idEtiquetas from Etiquetas  order by idEtiquetas desc limit 1"
+                        sSql = "select LAST_INSERT_ID() as idEtiquetas"
                     End If
 
                     rs.Open(sSql, c, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockUnspecified)
