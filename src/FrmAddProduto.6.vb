@@ -151,9 +151,10 @@ Partial Public Class FrmAddProduto
                 Dim xFormato As String = IIf(IsDBNull(rdAdd.Fields("Formato").Value), "", rdAdd.Fields("Formato").Value)
                 Me.C1F3(Me.C1F3.Rows.Count - 1, 4) = xTipoCampo
                 Dim xStyle As C1.Win.C1FlexGrid.CellStyle
-                ' There is one style per TipoCampo name, and unknown types fall back to String.
-                ' Formato, when set, becomes the display format.
-                xStyle = Me.C1F3.Styles.Add(xTipoCampo)
+                ' There is one style per TipoCampo name and Formato, and unknown types fall back to
+                ' String. Formato, when set, becomes the display format.
+                Dim xNomeStyle As String = xTipoCampo & "|" & xFormato
+                xStyle = Me.C1F3.Styles.Add(xNomeStyle)
                 If xTipoCampo = "String" Then
                     xStyle.DataType = System.Type.GetType("System.String")
                     xStyle.TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter
@@ -176,9 +177,9 @@ Partial Public Class FrmAddProduto
                 If xFormato <> "" Then
                     xStyle.Format = xFormato
                 End If
-                ' Column 3 takes the style named after the field type, so its value is typed as
-                ' String, Int32, Double or DateTime.
-                C1F3.SetCellStyle(Me.C1F3.Rows.Count - 1, 3, C1F3.Styles(xTipoCampo))
+                ' Column 3 takes the style named after the field type and format, so its value is
+                ' typed as String, Int32, Double or DateTime.
+                C1F3.SetCellStyle(Me.C1F3.Rows.Count - 1, 3, C1F3.Styles(xNomeStyle))
                 C1F3.SetCellImage(Me.C1F3.Rows.Count - 1, 0, My.Resources.delete2)
                 rdAdd.MoveNext()
             End While
