@@ -46,7 +46,7 @@ Public Class FrmAddMateriaPrima
         Me.Close()
     End Sub
 
-    Private Sub FrmAddProduto_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmAddMateriaPrima_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Call CaricaCategorias()
         Call CaricaFornecedor()
         If (xidMateriaPrima > 0) Then

@@ -28,7 +28,7 @@ Partial Public Class FrmOrdemProd
 
 #End Region
 
-    Private Sub FrmAddProduto_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmOrdemProd_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         xLoad = True
         CaricaLinhaProd()
         CaricaEmabalagem()

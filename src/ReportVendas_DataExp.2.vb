@@ -5,7 +5,7 @@ Imports ADODB
 Partial Public Class ReportVendas_DataExp
     Inherits System.Windows.Forms.Form
 
-    Private Sub FrmReportVendas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ReportVendas_DataExp_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The "?!?" value is treated as a missing setting, so the default printer name is stored
         ' and used.
         If LeggeStr("Conexoes", "PrinterZebra1") = "?!?" Then
