@@ -124,7 +124,7 @@ Public Class FrmAddLayout
 
         Catch ex As Exception
             MsgBox("Erro: " & ex.Message)
-            If cn IsNot Nothing AndAlso cn.State <> 0 Then
+            If cn IsNot Nothing AndAlso cn.State <> ADODB.ObjectStateEnum.adStateClosed Then
                 cn.Close()
             End If
             cn = Nothing

@@ -289,8 +289,8 @@ Partial Public Class FrmRastreabilidade
         MConneD.Close()
         MConneD = Nothing
         Finally
-            If RegSql IsNot Nothing AndAlso RegSql.State <> 0 Then RegSql.Close()
-            If MConneD IsNot Nothing AndAlso MConneD.State <> 0 Then MConneD.Close()
+            If RegSql IsNot Nothing AndAlso RegSql.State <> ADODB.ObjectStateEnum.adStateClosed Then RegSql.Close()
+            If MConneD IsNot Nothing AndAlso MConneD.State <> ADODB.ObjectStateEnum.adStateClosed Then MConneD.Close()
             C1F1.EndUpdate()
             Me.Cursor = Cursors.Default
         End Try
