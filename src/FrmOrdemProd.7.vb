@@ -401,7 +401,7 @@ Partial Public Class FrmOrdemProd
         xcn1 = Nothing
 
         ' The log entry is written only after the update has run.
-        RegistraLog("", "", "Finalizou ordem de producao: " & xIdOrdemProd.ToString, vUtente)
+        RegistraLog("", "", "Finalizou ordem de producao: " & xIdOrdemProd, vUtente)
 
         CarregaDadosOrdemProd(xIdOrdemProd)
     End Sub
