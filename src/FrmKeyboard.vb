@@ -251,27 +251,18 @@ Public Class FrmKeyboard
 
             End If
 
-            ' The dead key is consumed even when nothing combined. Shift lasts for one character
-            ' on this path too, unless lock is on.
-            xAcento = ""
-            If ckLock.Checked = False Then
-                If xShift = True Then
-                    carregaLower()
-                    xShift = False
-                End If
-            End If
-
         Else
             C1Text.SelectedText = sender.text
-            xAcento = ""
-            ' Shift lasts for one character only. It is dropped after the key unless lock is on.
-            If ckLock.Checked = False Then
-                If xShift = True Then
-                    carregaLower()
-                    xShift = False
-                End If
+        End If
+        ' A dead key is consumed even when nothing combined.
+        xAcento = ""
+        ' Shift lasts for one character only, on both paths. It is dropped after the key unless
+        ' lock is on.
+        If ckLock.Checked = False Then
+            If xShift = True Then
+                carregaLower()
+                xShift = False
             End If
-
         End If
     End Sub
 
