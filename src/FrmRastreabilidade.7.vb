@@ -384,7 +384,8 @@ Partial Public Class FrmRastreabilidade
             ' current cell.
             If C1F2.MouseCol > 1 Then
                 If C1F2.MouseRow > 0 Then
-                    If Not String.IsNullOrEmpty(Convert.ToString(C1F2.Item(C1F2.Row, C1F2.Col))) Then Clipboard.SetText(Convert.ToString(C1F2.Item(C1F2.Row, C1F2.Col)))
+                    Dim xTexto As String = Convert.ToString(C1F2.Item(C1F2.Row, C1F2.Col))
+                    If xTexto <> "" Then Clipboard.SetText(xTexto)
                 End If
             End If
         End If
@@ -394,7 +395,8 @@ Partial Public Class FrmRastreabilidade
         If C1F1.Rows.Count > 0 Then
             If C1F1.MouseCol > 1 Then
                 If C1F1.MouseRow > 0 Then
-                    If Not String.IsNullOrEmpty(Convert.ToString(C1F1.Item(C1F1.Row, C1F1.Col))) Then Clipboard.SetText(Convert.ToString(C1F1.Item(C1F1.Row, C1F1.Col)))
+                    Dim xTexto As String = Convert.ToString(C1F1.Item(C1F1.Row, C1F1.Col))
+                    If xTexto <> "" Then Clipboard.SetText(xTexto)
                 End If
             End If
         End If
