@@ -21,7 +21,7 @@ Public Class FrmUtility
 		Try
 			' Any failure to connect or select the database ends the click silently, and the wait
 			' cursor is set only after this, so early exits leave the cursor unchanged.
-			stringdiconexao = "Driver={mysql odbc 5.1 driver};port=3306;server=" & vServidor & ";uid=root;password=DB_PASSWORD;"
+			stringdiconexao = "Driver={mysql odbc 5.1 driver};port=3306;server=" & vServidor & ";uid=" & xUserServidor & ";password=" & xPasswordMySQL & ";"
 			cn = New ADODB.Connection
 			cn.ConnectionString = stringdiconexao
 			cn.CursorLocation = ADODB.CursorLocationEnum.adUseClient

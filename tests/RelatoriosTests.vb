@@ -494,6 +494,15 @@ Public Class UtilityTests
         u.TxtSenha.Text = "errada"
         Assert.Contains("Senha errada", ComMsgBox(Sub() u.Button1.PerformClick(), "OK"))
 
+        ' Button1: with its password it logs in as the configured user and takes the temperature
+        ' from the rejected label whose first 8 characters are the serial.
+        Dim vSerial As String = Format(n, "00000000")
+        Dim idArc As Long = Insere("insert into producaoarc (Etiqueta, Temperatura) values ('XX" & vSerial & "YY', 2)")
+        Executa("insert into rejeitadasarc (CodigoGrande) values ('" & vSerial & "ABCDE7')")
+        u.TxtSenha.Text = "ADMIN_PASSWORD"
+        u.Button1.PerformClick()
+        Assert.Equal(7, CInt(Valor("select Temperatura from producaoarc where idProducaoArc = " & idArc)))
+
         ' Button4: the O.P. of a sold label comes from its archived production row.
         Dim idOp As Long = Insere("insert into ordemprod (NumeroOP, idStatusOP) values ('OPU" & n & "', 3)")
         Executa("insert into producaoarc (Etiqueta, IdOrdemProd) values ('UV" & n & "', " & idOp & ")")
