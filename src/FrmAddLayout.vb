@@ -161,7 +161,7 @@ Public Class FrmAddLayout
             End If
             ' Here the target name gets the extension taken from LabelPadrao, as in the other
             ' paths.
-            Dim objStartInfo As New System.Diagnostics.ProcessStartInfo(vProgramaLayout, vPastaEtiquetas & "\" & TxtArquivoZebra.Text & xext)
+            Dim objStartInfo As New System.Diagnostics.ProcessStartInfo(vProgramaLayout, """" & vPastaEtiquetas & "\" & TxtArquivoZebra.Text & xext & """")
             objStartInfo.UseShellExecute = False
             objStartInfo.CreateNoWindow = True
             Dim objProcess As New System.Diagnostics.Process
@@ -325,7 +325,7 @@ Inizio:
                 End If
                 Me.Cursor = Cursors.Default
 
-                Dim objStartInfo As New System.Diagnostics.ProcessStartInfo(vProgramaLayout, vPastaEtiquetas & "\" & TxtArquivoZebra.Text & xext)
+                Dim objStartInfo As New System.Diagnostics.ProcessStartInfo(vProgramaLayout, """" & vPastaEtiquetas & "\" & TxtArquivoZebra.Text & xext & """")
                 objStartInfo.UseShellExecute = False
                 objStartInfo.CreateNoWindow = True
                 Dim objProcess As New System.Diagnostics.Process
@@ -362,7 +362,7 @@ Inizio:
                 End If
                 Me.Cursor = Cursors.Default
 
-                Dim objStartInfo As New System.Diagnostics.ProcessStartInfo(vProgramaLayout, vPastaEtiquetas & "\" & TxtArquivoZebra.Text & xext)
+                Dim objStartInfo As New System.Diagnostics.ProcessStartInfo(vProgramaLayout, """" & vPastaEtiquetas & "\" & TxtArquivoZebra.Text & xext & """")
                 objStartInfo.UseShellExecute = False
                 objStartInfo.CreateNoWindow = True
                 Dim objProcess As New System.Diagnostics.Process
@@ -399,7 +399,7 @@ Inizio:
                     End If
                     Me.Cursor = Cursors.Default
 
-                    Dim objStartInfo As New System.Diagnostics.ProcessStartInfo(vProgramaLayout, vPastaEtiquetas & "\" & TxtArquivoZebra.Text & xext)
+                    Dim objStartInfo As New System.Diagnostics.ProcessStartInfo(vProgramaLayout, """" & vPastaEtiquetas & "\" & TxtArquivoZebra.Text & xext & """")
                     objStartInfo.UseShellExecute = False
                     objStartInfo.CreateNoWindow = True
                     Dim objProcess As New System.Diagnostics.Process
@@ -514,7 +514,7 @@ Inizio:
             End If
             Me.Cursor = Cursors.Default
 
-            Dim objStartInfo As New System.Diagnostics.ProcessStartInfo(vProgramaLayout, vPastaEtiquetas & "\" & TxtArquivoZebra.Text & xext)
+            Dim objStartInfo As New System.Diagnostics.ProcessStartInfo(vProgramaLayout, """" & vPastaEtiquetas & "\" & TxtArquivoZebra.Text & xext & """")
             objStartInfo.UseShellExecute = False
             objStartInfo.CreateNoWindow = True
             Dim objProcess As New System.Diagnostics.Process

@@ -352,7 +352,7 @@ Partial Public Class FrmAddProduto
 
         ' The layout program opens the selected label file, and this form waits until that program
         ' exits. The code read below is therefore taken only after editing ends.
-        Dim xCommand As New ProcessStartInfo(vProgramaLayout, vPastaEtiquetas & "\" & Me.xyNomeFile)
+        Dim xCommand As New ProcessStartInfo(vProgramaLayout, """" & vPastaEtiquetas & "\" & Me.xyNomeFile & """")
         xCommand.UseShellExecute = False
         xCommand.CreateNoWindow = True
 

@@ -656,7 +656,7 @@ Public Class FrmLayout
 
             ' UseShellExecute is False, so vProgramaLayout must name an executable. The layout
             ' file is passed as its argument.
-            Dim pS As New System.Diagnostics.ProcessStartInfo(vProgramaLayout, vPastaEtiquetas & "\" & xyNomeFile)
+            Dim pS As New System.Diagnostics.ProcessStartInfo(vProgramaLayout, """" & vPastaEtiquetas & "\" & xyNomeFile & """")
             pS.UseShellExecute = False
             pS.CreateNoWindow = True
 

@@ -145,6 +145,17 @@ Public Class DispositivosTests
         Dim vModelo As String = IO.File.ReadAllText(Application.StartupPath & "/Label_Padrao.lbl")
         Assert.Equal(vModelo, Valor("select CodZPL from etiquetas where Nome = 'TDesigner'"))
         Assert.Equal("TDesigner.lbl", Valor("select LocalArquivo from etiquetas where Nome = 'TDesigner'"))
+
+        ' A file name with a space reaches the designer whole, from here and from FrmLayout's edit.
+        Assert.Empty(NovoLayout("T Designer"))
+        Assert.Equal(vModelo, Valor("select CodZPL from etiquetas where Nome = 'T Designer'"))
+        IO.File.WriteAllText(vPastaEtiquetas & "/T Designer.lbl", "^XA^FDEditado^FS^XZ")
+        Dim f As New FrmLayout
+        f.Show()
+        Seleciona(f.CbEtiqueta, Valor("select idEtiquetas from etiquetas where Nome = 'T Designer'"))
+        Assert.Empty(ComMsgBox(Sub() f.Button20.PerformClick(), "OK"))
+        Assert.Equal("^XA^FDEditado^FS^XZ", Valor("select CodZPL from etiquetas where Nome = 'T Designer'"))
+        f.Close()
     End Sub
 
     <Fact>

@@ -4,9 +4,9 @@
 ' to .zpl, and to the print file named first (softdesigner.NomeFileZPL) in the same folder.
 Module Designer
     Sub Main(ByVal args() As String)
-        ' The callers pass the label path unquoted and joined with "\", which Mono's splitting of
-        ' the argument string drops (and splits at spaces): the file is found by those pieces.
-        Dim vEtiqueta As String = Acha("/", String.Join(" ", args, 1, args.Length - 1))
+        ' The callers pass the label path quoted, as one argument, joined with "\": the file is
+        ' found by its pieces.
+        Dim vEtiqueta As String = Acha("/", args(1))
         Dim vZPL As Byte() = IO.File.ReadAllBytes(vEtiqueta)
         IO.File.WriteAllBytes(IO.Path.ChangeExtension(vEtiqueta, ".prn"), vZPL)
         IO.File.WriteAllBytes(IO.Path.Combine(IO.Path.GetDirectoryName(vEtiqueta), args(0)), vZPL)
