@@ -344,6 +344,21 @@ Partial Public Class FrmAddProduto
             MsgBox("Selecionar uma etiqueta", vbCritical)
             Exit Sub
         End If
+        ' The selected label's design file and its designer program, as FrmLayout reads them.
+        Dim cnE As ADODB.Connection = ConectarDB()
+        Dim CmdE As New ADODB.Command
+        Dim rsE As New ADODB.Recordset
+        CmdE.ActiveConnection = cnE
+        CmdE.CommandText = "select LocalArquivo, Software, NomeFileZPL from etiquetas left join softdesigner on etiquetas.idSoftDesigner = softdesigner.idSoftDesigner where idEtiquetas = ?"
+        CmdE.Parameters.Append(CmdE.CreateParameter("idEtiquetas", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 0, CInt(CType(CbEtiqueta.SelectedItem, CaricaCombo).Valor)))
+        rsE.Open(CmdE)
+        If rsE.RecordCount > 0 Then
+            Me.xyNomeFile = rsE.Fields("LocalArquivo").Value & ""
+            vProgramaLayout = rsE.Fields("Software").Value & ""
+            vFilePrinterZPL = rsE.Fields("NomeFileZPL").Value & ""
+        End If
+        rsE.Close()
+        cnE.Close()
         If System.IO.File.Exists(vPastaEtiquetas & "\" & Me.xyNomeFile) = False Then
             Dim xResp As Integer
             xResp = MsgBox("O Aquivo de Etiquetas nao existe", vbCritical)
@@ -373,7 +388,7 @@ Partial Public Class FrmAddProduto
         Dim BD As ADODB.Connection
         Dim xSQL As String
         BD = ConectarDB()
-        xSQL = "update Etiquetas set CodZPL = '" & DoubleApice(xyCodigoZPL) & "' " & " where idEtiquetas = " & CType(CbEtiqueta.SelectedItem, CaricaCombo).Valor
+        xSQL = "update Etiquetas set CodZPL = '" & DoubleApice(xyCodigoZPL.Replace("\", "\\")) & "' " & " where idEtiquetas = " & CType(CbEtiqueta.SelectedItem, CaricaCombo).Valor
         BD.Execute(xSQL)
         BD.Close()
         BD = Nothing

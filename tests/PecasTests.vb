@@ -205,7 +205,7 @@ Public Class EtiquetaProdutoTests
         Prepara()
         Dim vCodigo As String = "ETQ" & Now.Ticks Mod 1000000
         Dim idP As Long = Insere("insert into produtos (Codigo, Descricao) values ('" & vCodigo & "', 'Produto etiqueta')")
-        Dim idE As Long = Insere("insert into etiquetas (Nome, TipoEtiqueta, CodZPL) values ('L" & vCodigo & "', 2, '^XA^XZ')")
+        Dim idE As Long = Insere("insert into etiquetas (Nome, TipoEtiqueta, CodZPL, LocalArquivo, idSoftDesigner) values ('L" & vCodigo & "', 2, '^XA^XZ', 'L" & vCodigo & " p.lbl', 1)")
         Dim f As New FrmAddProduto
         f.Show()
         f.TxtCodProd.Text = vCodigo
@@ -216,6 +216,11 @@ Public Class EtiquetaProdutoTests
         Assert.Equal(CInt(idE), CInt(Valor("select idEtiquetas from produtos where idProduto = " & idP)))
 
         f.BtEditar.PerformClick()
+        ' Button20: the designer prints the label's own file, whose name has a space, and that ZPL
+        ' is stored whole.
+        IO.File.WriteAllText(vPastaEtiquetas & "/L" & vCodigo & " p.lbl", "^XA^FH\^FDProduto^FS^XZ")
+        Assert.Empty(ComMsgBox(Sub() f.Button20.PerformClick(), "OK"))
+        Assert.Equal("^XA^FH\^FDProduto^FS^XZ", Valor("select CodZPL from etiquetas where idEtiquetas = " & idE))
         ComMsgBox(Sub() f.Button23.PerformClick(), "Yes", "OK")
         Assert.Null(Valor("select idEtiquetas from etiquetas where idEtiquetas = " & idE))
         Assert.DoesNotContain(f.CbEtiqueta.Items.Cast(Of CaricaCombo), Function(c) c.Valor.ToString = idE.ToString)
